@@ -11,7 +11,7 @@ dlls=$(ls bin/*.Tests/*.Tests.dll)
 set +e
 mono "$runner" $dlls -nologo -parallel none | tee .data/test.log
 set -e
-total=$(grep -Eo 'Total: [0-9]+' .data/test.log | awk '{s+=$2} END {print s+0}')
-failed=$(grep -Eo '(Failed|Errors): [0-9]+' .data/test.log | awk '{s+=$2} END {print s+0}')
+total=$(grep -Eo 'Total: +[0-9]+' .data/test.log | awk '{s+=$2} END {print s+0}')
+failed=$(grep -Eo '(Failed|Errors): +[0-9]+' .data/test.log | awk '{s+=$2} END {print s+0}')
 echo "$((total - failed)) passed, $failed failed"
 [ "$failed" -eq 0 ] && [ "$total" -gt 0 ]

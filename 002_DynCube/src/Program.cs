@@ -84,8 +84,12 @@ namespace DynCube
 
         private static void AboutToExecuteMessage(string sSQL)
         {
-            File.AppendAllText("Executed.sql", "----------------------------------------------------------------" + Environment.NewLine);
-            File.AppendAllText("Executed.sql", sSQL);
+            // The main thread and the workers append here at once; the lock keeps each entry whole.
+            lock (typeof(Program))
+            {
+                File.AppendAllText("Executed.sql", "----------------------------------------------------------------" + Environment.NewLine);
+                File.AppendAllText("Executed.sql", sSQL);
+            }
         }
 
         private static void ExceptionMessage(Exception ex)
@@ -112,8 +116,6 @@ namespace DynCube
                 CubeDefinitionCollection oCubeInfo = new CubeDefinitionCollection();
                 string sSQL = CubeFunctions.PerformSubs(sum, sTemplate, oCubeInfo);
 
-                // Several workers append to Executed.sql without a lock, so entries from different
-                // cubes can interleave.
                 AboutToExecuteMessage(sSQL);
                 string SQL = ConfigurationManager.ConnectionStrings["SQL"].ConnectionString;
                 using (SqlConnection conn = new SqlConnection(SQL))
