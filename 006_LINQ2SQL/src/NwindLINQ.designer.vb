@@ -15,7 +15,7 @@ Public Class NwindLINQDataContext
 	End Sub
 	
 	Public Sub New()
-		MyBase.New(Global.LINQ2SQL.My.MySettings.Default.NwindLINQConnectionString)
+		MyBase.New(Global.LINQ2SQL.My.MySettings.Default.NorthwindConnectionString)
 	End Sub
 	
 	Public ReadOnly Property Categories() As System.Data.Linq.Table(Of Category)

@@ -38,7 +38,7 @@ Namespace System.Data.Linq
         End Sub
     End Class
 
-    Public Class DataContext
+    Partial Public Class DataContext
         Implements IDisposable
 
         Private ReadOnly conn As IDbConnection
@@ -48,6 +48,8 @@ Namespace System.Data.Linq
         Private ReadOnly identities As New Dictionary(Of Type, Dictionary(Of String, Object))
 
         Public Property Log As IO.TextWriter
+
+        Public ReadOnly Property ChangeConflicts As New ChangeConflictCollection
 
         Public Sub New(ByVal connection As String)
             Me.New(New MySqlConnector.MySqlConnection(connection))
@@ -127,10 +129,7 @@ Namespace System.Data.Linq
             Dim key As String = MetaTable.KeyString(meta.Columns.Select(Function(c, i) row(i)).Where(Function(v, i) meta.Columns(i).Attr.IsPrimaryKey))
             Dim entity As Object = Nothing
             If Identity(meta.Type).TryGetValue(key, entity) Then Return entity
-            entity = Activator.CreateInstance(meta.Type, True)
-            For i As Integer = 0 To meta.Columns.Count - 1
-                meta.Columns(i).SetValue(entity, row(i))
-            Next
+            entity = meta.Create(row)
             Identity(meta.Type)(key) = entity
             Tracked(entity) = New Tracking With {.State = EntityState.Unchanged, .Original = Snapshot(meta, entity)}
             For Each a As MetaAssociation In meta.Associations
@@ -221,12 +220,20 @@ Namespace System.Data.Linq
             Return ordered
         End Function
 
-        Private Shared Function Differs(ByVal a As Object, ByVal b As Object) As Boolean
+        Friend Shared Function Differs(ByVal a As Object, ByVal b As Object) As Boolean
             If TypeOf a Is Byte() AndAlso TypeOf b Is Byte() Then Return Not DirectCast(a, Byte()).SequenceEqual(DirectCast(b, Byte()))
             Return Not Object.Equals(a, b)
         End Function
 
         Public Sub SubmitChanges()
+            SubmitChanges(ConflictMode.FailOnFirstConflict)
+        End Sub
+
+        ' Every change goes in one transaction. A conflict rolls it back: at once with
+        ' FailOnFirstConflict, after trying the other changes with ContinueOnConflict.
+        Public Sub SubmitChanges(ByVal mode As ConflictMode)
+            ChangeConflicts.Clear()
+            conflictMode = mode
             DiscoverNew()
             Dim entities As List(Of KeyValuePair(Of Object, Tracking)) = Tracked.ToList()
             Dim order As List(Of Type) = InDependencyOrder(entities.Select(Function(p) p.Key.GetType()))
@@ -246,6 +253,7 @@ Namespace System.Data.Linq
                         Delete(MetaTable.Get(t), p.Key, p.Value)
                     Next
                 Next
+                If ChangeConflicts.Count > 0 Then Throw New ChangeConflictException(ChangeConflicts.Count & " of the updates failed.")
                 transaction.Commit()
             Catch
                 transaction.Rollback()
@@ -267,46 +275,93 @@ Namespace System.Data.Linq
             Next
         End Sub
 
+        Private conflictMode As ConflictMode
+
+        ' The context's own Insert, Update and Delete methods for the entity's class, where it has
+        ' them, write the entity in place of generated SQL: Insert<Name>(current),
+        ' Update<Name>(current, original), Delete<Name>(current, original).
+        Private Function Custom(ByVal verb As String, ByVal meta As MetaTable, ByVal ParamArray args As Object()) As Boolean
+            Dim m As MethodInfo = Me.GetType().GetMethods(BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).FirstOrDefault(
+                Function(x) x.Name.StartsWith(verb) AndAlso x.ReturnType Is GetType(Void) AndAlso
+                            x.GetParameters().Select(Function(p) p.ParameterType).SequenceEqual(args.Select(Function(a) meta.Type)))
+            If m Is Nothing Then Return False
+            m.Invoke(Me, args)
+            Return True
+        End Function
+
+        Private Shared Function Original(ByVal meta As MetaTable, ByVal t As Tracking) As Object
+            Return meta.Create(t.Original)
+        End Function
+
+        ' No row hit: the database row, if it still stands, tells which members changed there.
+        Private Sub Conflict(ByVal meta As MetaTable, ByVal entity As Object, ByVal t As Tracking)
+            Dim keys As List(Of MetaColumn) = meta.Keys
+            Dim row As Object() = Rows("SELECT " & String.Join(", ", meta.Columns.Select(Function(c) "[" & c.Name & "]")) & " FROM " & meta.TableName &
+                                       " WHERE " & Where(keys, 0), keys.Select(Function(c) t.Original(meta.Columns.IndexOf(c))).ToList()).FirstOrDefault()
+            Dim members As New List(Of MemberChangeConflict)
+            If row IsNot Nothing Then
+                For i As Integer = 0 To meta.Columns.Count - 1
+                    If Not meta.Columns(i).IsVersion AndAlso Differs(meta.Columns(i).Convert(row(i)), t.Original(i)) Then
+                        members.Add(New MemberChangeConflict(entity, meta, meta.Columns(i), t, row))
+                    End If
+                Next
+            End If
+            ChangeConflicts.Add(New ObjectChangeConflict(entity, members, row Is Nothing))
+            If conflictMode = ConflictMode.FailOnFirstConflict Then Throw New ChangeConflictException("Row not found or changed.")
+        End Sub
+
         Private Sub Insert(ByVal meta As MetaTable, ByVal entity As Object)
             SyncForeignKeys(meta, entity)
+            If Not Custom("Insert", meta, entity) Then InsertRow(meta, entity)
+            ' A single integer key that is still 0 was numbered by the database: it is read back.
+            Dim keys As List(Of MetaColumn) = meta.Keys
+            If keys.Count = 1 AndAlso {GetType(Integer), GetType(Long), GetType(Short)}.Contains(keys(0).ValueType) AndAlso
+               Convert.ToInt64(If(keys(0).GetValue(entity), 0)) = 0 Then
+                keys(0).SetValue(entity, Rows("SELECT LAST_INSERT_ID()", New Object() {})(0)(0))
+            End If
+            Refresh(meta, entity)
+        End Sub
+
+        Private Sub InsertRow(ByVal meta As MetaTable, ByVal entity As Object)
             Dim cols As List(Of MetaColumn) = meta.Columns.Where(Function(c) Not c.Attr.IsDBGenerated AndAlso Not c.Attr.IsVersion).ToList()
             Using cmd As IDbCommand = Command("INSERT INTO " & meta.TableName & " (" & String.Join(", ", cols.Select(Function(c) "[" & c.Name & "]")) &
                                               ") VALUES (" & String.Join(", ", cols.Select(Function(c, i) "@p" & i)) & ")",
                                               cols.Select(Function(c) c.GetValue(entity)).ToList())
                 cmd.ExecuteNonQuery()
             End Using
-            ' A single integer key that the database numbers is read back.
-            Dim keys As List(Of MetaColumn) = meta.Keys
-            If keys.Count = 1 AndAlso {GetType(Integer), GetType(Long), GetType(Short)}.Contains(keys(0).ValueType) AndAlso
-               (keys(0).Attr.IsDBGenerated OrElse Convert.ToInt64(If(keys(0).GetValue(entity), 0)) = 0) Then
-                keys(0).SetValue(entity, Rows("SELECT LAST_INSERT_ID()", New Object() {})(0)(0))
-            End If
-            Refresh(meta, entity)
         End Sub
 
         Private Sub Update(ByVal meta As MetaTable, ByVal entity As Object, ByVal t As Tracking)
             SyncForeignKeys(meta, entity)
             Dim changed As List(Of MetaColumn) = meta.Columns.Where(Function(c, i) Differs(c.GetValue(entity), t.Original(i))).ToList()
             If changed.Count = 0 Then Return
+            If Custom("Update", meta, entity, Original(meta, t)) Then
+                Refresh(meta, entity)
+                Return
+            End If
             Dim values As List(Of Object) = changed.Select(Function(c) c.GetValue(entity)).ToList()
             Dim check As String = CheckOriginal(meta, t, values)
             Using cmd As IDbCommand = Command("UPDATE " & meta.TableName & " SET " & String.Join(", ", changed.Select(Function(c, i) "[" & c.Name & "] = @p" & i)) &
                                               " WHERE " & check, values)
-                If cmd.ExecuteNonQuery() = 0 Then Throw New ChangeConflictException("Row not found or changed.")
+                If cmd.ExecuteNonQuery() = 0 Then
+                    Conflict(meta, entity, t)
+                    Return
+                End If
             End Using
             Refresh(meta, entity)
         End Sub
 
         Private Sub Delete(ByVal meta As MetaTable, ByVal entity As Object, ByVal t As Tracking)
+            If Custom("Delete", meta, entity, Original(meta, t)) Then Return
             Dim values As New List(Of Object)
             Using cmd As IDbCommand = Command("DELETE FROM " & meta.TableName & " WHERE " & CheckOriginal(meta, t, values), values)
-                If cmd.ExecuteNonQuery() = 0 Then Throw New ChangeConflictException("Row not found or changed.")
+                If cmd.ExecuteNonQuery() = 0 Then Conflict(meta, entity, t)
             End Using
         End Sub
 
         ' The original key, and the original version where the table has one, must still stand.
         Private Shared Function CheckOriginal(ByVal meta As MetaTable, ByVal t As Tracking, ByVal values As List(Of Object)) As String
-            Dim cols As List(Of MetaColumn) = meta.Columns.Where(Function(c) c.Attr.IsPrimaryKey OrElse c.Attr.IsVersion).ToList()
+            Dim cols As List(Of MetaColumn) = meta.Columns.Where(Function(c) c.Attr.IsPrimaryKey OrElse c.IsVersion).ToList()
             Dim sql As String = Where(cols, values.Count)
             values.AddRange(cols.Select(Function(c) t.Original(meta.Columns.IndexOf(c))))
             Return sql

@@ -5,11 +5,13 @@ Namespace System.Data.Linq
         Public Attr As ColumnAttribute
         Public Name As String
         Public MemberName As String
+        Public Member As PropertyInfo
         Private field As FieldInfo
         Private prop As PropertyInfo
 
         Public Sub New(ByVal member As PropertyInfo, ByVal attr As ColumnAttribute)
             Me.Attr = attr
+            Me.Member = member
             MemberName = member.Name
             Name = If(attr.Name, member.Name)
             If attr.Storage IsNot Nothing Then
@@ -45,11 +47,22 @@ Namespace System.Data.Linq
             Return v
         End Function
 
+        ' A version is the table's version column, or else a row version the database generates.
+        Public ReadOnly Property IsVersion As Boolean
+            Get
+                Return Attr.IsVersion OrElse (Attr.IsDBGenerated AndAlso Not Attr.IsPrimaryKey)
+            End Get
+        End Property
+
+        ' A database value in the column's own type.
+        Public Function Convert(ByVal value As Object) As Object
+            If value Is DBNull.Value OrElse value Is Nothing Then Return Nothing
+            If ValueType.IsInstanceOfType(value) Then Return value
+            Return If(ValueType Is GetType(String), value.ToString(), System.Convert.ChangeType(value, ValueType))
+        End Function
+
         Public Sub SetValue(ByVal entity As Object, ByVal value As Object)
-            If value Is DBNull.Value Then value = Nothing
-            If value IsNot Nothing AndAlso Not ValueType.IsInstanceOfType(value) Then
-                value = If(ValueType Is GetType(String), value.ToString(), Convert.ChangeType(value, ValueType))
-            End If
+            value = Convert(value)
             If IsLink Then value = Activator.CreateInstance(StoredType, value)
             If field IsNot Nothing Then field.SetValue(entity, value) Else prop.SetValue(entity, value, Nothing)
         End Sub
@@ -72,6 +85,8 @@ Namespace System.Data.Linq
         Public ReadOnly Columns As New List(Of MetaColumn)
         Public ReadOnly Associations As New List(Of MetaAssociation)
 
+        Public IsTable As Boolean
+
         Public Shared Function [Get](ByVal t As Type) As MetaTable
             SyncLock cache
                 Dim m As MetaTable = Nothing
@@ -92,6 +107,7 @@ Namespace System.Data.Linq
 
         Private Sub Build()
             Dim ta As TableAttribute = Type.GetCustomAttributes(GetType(TableAttribute), True).Cast(Of TableAttribute)().FirstOrDefault()
+            IsTable = ta IsNot Nothing
             TableName = LocalName(If(ta IsNot Nothing AndAlso ta.Name IsNot Nothing, ta.Name, Type.Name))
             Dim props As PropertyInfo() = Type.GetProperties(BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
             For Each p As PropertyInfo In props
@@ -132,6 +148,15 @@ Namespace System.Data.Linq
                 Return Columns.Where(Function(c) c.Attr.IsPrimaryKey).ToList()
             End Get
         End Property
+
+        ' A new object with the given column values.
+        Public Function Create(ByVal row As Object()) As Object
+            Dim entity As Object = Activator.CreateInstance(Type, True)
+            For i As Integer = 0 To Columns.Count - 1
+                Columns(i).SetValue(entity, row(i))
+            Next
+            Return entity
+        End Function
 
         Public Function KeyOf(ByVal entity As Object) As String
             Return KeyString(Keys.Select(Function(c) c.GetValue(entity)))
