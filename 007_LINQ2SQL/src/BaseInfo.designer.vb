@@ -405,7 +405,8 @@ Public Class Product
 	<System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
 	Private Sub Attach_Order_Details(ByVal entity As Order_Detail)
 		Me.OnPropertyChanging(Nothing)
-		entity.Product = Me
+		' Order_Detail is 006's class, whose Product is 006's, so this Product is handed on late-bound.
+		entity.Product = CObj(Me)
 		Me.OnPropertyChanged(Nothing)
 	End Sub
 	

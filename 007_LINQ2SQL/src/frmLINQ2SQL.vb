@@ -71,7 +71,7 @@ Public Class frmLINQ2SQL
         sbLog.Append("LoadFromLinq Procedure (US Customers)" & vbCrLf)
         sw.Start()
         If optLinqSproc.Checked Then
-            CustomerBindingSource.DataSource = dcNwind.GetCustomersByCountry("USA").GetResult(Of Customer)()
+            CustomerBindingSource.DataSource = dcNwind.uspGetCustomersByCountry("USA")
         Else
             CustomerBindingSource.DataSource = From Custs In dcNwind.Customers _
                                                             Where Custs.Country = "USA" _

@@ -379,31 +379,4 @@ Namespace System.Data.Linq
         End Sub
     End Class
 
-    Public NotInheritable Class Table(Of T As Class)
-        Implements IEnumerable(Of T)
-
-        Private ReadOnly context As DataContext
-
-        Friend Sub New(ByVal context As DataContext)
-            Me.context = context
-        End Sub
-
-        Public Sub Add(ByVal entity As T)
-            context.MarkNew(entity)
-        End Sub
-
-        ' Marks the entity for deletion; SubmitChanges deletes it.
-        Public Sub Remove(ByVal entity As T)
-            context.MarkDeleted(entity)
-        End Sub
-
-        Public Function GetEnumerator() As IEnumerator(Of T) Implements IEnumerable(Of T).GetEnumerator
-            Return context.Query(MetaTable.Get(GetType(T)), Nothing, New Object() {}).Cast(Of T)().GetEnumerator()
-        End Function
-
-        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return GetEnumerator()
-        End Function
-    End Class
-
 End Namespace
