@@ -133,7 +133,7 @@ Public Class frmLINQ2SQL
     End Sub
 
     Private Sub OrdersBindingSource_PositionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OrdersBindingSource.PositionChanged
-        If optLinqQueries.Checked And OrdersBindingSource.Current IsNot Nothing Then
+        If optLinqQueries.Checked AndAlso OrdersBindingSource.Current IsNot Nothing Then
             LoadOrder_DetailsGrid()
         End If
     End Sub
