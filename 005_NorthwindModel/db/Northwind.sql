@@ -1,5 +1,7 @@
 -- Northwind: the server Northwind of 005's ClientEntities and of 004's synchronization.
--- Small, made-up seed; foreign keys carry the names of the model's relationships.
+-- Small, made-up seed; foreign keys carry the names of the model's relationships. For the
+-- synchronization, the server keeps LastEditDate and CreationDate of Customers, Orders and
+-- Order_Details on every write, and records each deleted row in a tombstone table.
 DROP DATABASE IF EXISTS Northwind;
 CREATE DATABASE Northwind;
 USE Northwind;
@@ -64,8 +66,8 @@ CREATE TABLE Customers (
   Country nvarchar(15) NULL,
   Phone nvarchar(24) NULL,
   Fax nvarchar(24) NULL,
-  LastEditDate datetime NULL,
-  CreationDate datetime NULL
+  LastEditDate datetime(6) NULL,
+  CreationDate datetime(6) NULL
 );
 
 CREATE TABLE Employees (
@@ -105,8 +107,8 @@ CREATE TABLE Orders (
   ShipRegion nvarchar(15) NULL,
   ShipPostalCode nvarchar(10) NULL,
   ShipCountry nvarchar(15) NULL,
-  LastEditDate datetime NULL,
-  CreationDate datetime NULL,
+  LastEditDate datetime(6) NULL,
+  CreationDate datetime(6) NULL,
   CONSTRAINT FK_Orders_Customers FOREIGN KEY (CustomerID) REFERENCES Customers (CustomerID),
   CONSTRAINT FK_Orders_Employees FOREIGN KEY (EmployeeID) REFERENCES Employees (EmployeeID)
 );
@@ -117,8 +119,8 @@ CREATE TABLE Order_Details (
   UnitPrice decimal(19,4) NOT NULL,
   Quantity smallint NOT NULL,
   Discount float NOT NULL,
-  LastEditDate datetime NULL,
-  CreationDate datetime NULL,
+  LastEditDate datetime(6) NULL,
+  CreationDate datetime(6) NULL,
   PRIMARY KEY (OrderID, ProductID),
   CONSTRAINT FK_Order_Details_Orders FOREIGN KEY (OrderID) REFERENCES Orders (OrderID)
 );
@@ -165,9 +167,40 @@ INSERT INTO Orders (OrderID, CustomerID, EmployeeID, OrderDate, RequiredDate, Sh
   (11062, 'LONDO', 1, '1998-04-30', '1998-05-28', NULL, 2, 29.93, 'London Larder', '9 Mill Lane', 'London', NULL, 'EC2 5NT', 'UK', '2007-01-10', '2007-01-10');
 
 INSERT INTO Order_Details (OrderID, ProductID, UnitPrice, Quantity, Discount, LastEditDate, CreationDate) VALUES
-  (10643, 5, 25.89, 15, 0.25, '2007-01-10', '2007-01-10'),
-  (10643, 1, 18.00, 21, 0.25, '2007-01-10', '2007-01-10'),
-  (10692, 3, 22.00, 20, 0, '2007-01-10', '2007-01-10'),
-  (10730, 6, 31.23, 15, 0.05, '2007-01-10', '2007-01-10'),
-  (11061, 2, 19.00, 15, 0, '2007-01-10', '2007-01-10'),
+  (10643, 28, 45.60, 15, 0.25, '2007-01-10', '2007-01-10'),
+  (10643, 39, 18.00, 21, 0.25, '2007-01-10', '2007-01-10'),
+  (10692, 63, 43.90, 20, 0, '2007-01-10', '2007-01-10'),
+  (10730, 16, 17.45, 15, 0.05, '2007-01-10', '2007-01-10'),
+  (11061, 60, 34.00, 15, 0, '2007-01-10', '2007-01-10'),
   (11062, 4, 21.35, 10, 0.1, '2007-01-10', '2007-01-10');
+
+CREATE TABLE Customers_Deleted (CustomerID nchar(5) NOT NULL, DeletionDate datetime(6) NOT NULL);
+CREATE TABLE Orders_Deleted (OrderID int NOT NULL, DeletionDate datetime(6) NOT NULL);
+CREATE TABLE Order_Details_Deleted (OrderID int NOT NULL, ProductID int NOT NULL, DeletionDate datetime(6) NOT NULL);
+
+DELIMITER //
+CREATE TRIGGER Customers_insert BEFORE INSERT ON Customers FOR EACH ROW BEGIN
+  SET NEW.CreationDate = UTC_TIMESTAMP(6), NEW.LastEditDate = NEW.CreationDate;
+  DELETE FROM Customers_Deleted WHERE CustomerID = NEW.CustomerID;
+END//
+CREATE TRIGGER Customers_update BEFORE UPDATE ON Customers FOR EACH ROW
+  SET NEW.LastEditDate = UTC_TIMESTAMP(6), NEW.CreationDate = OLD.CreationDate//
+CREATE TRIGGER Customers_delete AFTER DELETE ON Customers FOR EACH ROW
+  INSERT INTO Customers_Deleted VALUES (OLD.CustomerID, UTC_TIMESTAMP(6))//
+CREATE TRIGGER Orders_insert BEFORE INSERT ON Orders FOR EACH ROW BEGIN
+  SET NEW.CreationDate = UTC_TIMESTAMP(6), NEW.LastEditDate = NEW.CreationDate;
+  DELETE FROM Orders_Deleted WHERE OrderID = NEW.OrderID;
+END//
+CREATE TRIGGER Orders_update BEFORE UPDATE ON Orders FOR EACH ROW
+  SET NEW.LastEditDate = UTC_TIMESTAMP(6), NEW.CreationDate = OLD.CreationDate//
+CREATE TRIGGER Orders_delete AFTER DELETE ON Orders FOR EACH ROW
+  INSERT INTO Orders_Deleted VALUES (OLD.OrderID, UTC_TIMESTAMP(6))//
+CREATE TRIGGER Order_Details_insert BEFORE INSERT ON Order_Details FOR EACH ROW BEGIN
+  SET NEW.CreationDate = UTC_TIMESTAMP(6), NEW.LastEditDate = NEW.CreationDate;
+  DELETE FROM Order_Details_Deleted WHERE OrderID = NEW.OrderID AND ProductID = NEW.ProductID;
+END//
+CREATE TRIGGER Order_Details_update BEFORE UPDATE ON Order_Details FOR EACH ROW
+  SET NEW.LastEditDate = UTC_TIMESTAMP(6), NEW.CreationDate = OLD.CreationDate//
+CREATE TRIGGER Order_Details_delete AFTER DELETE ON Order_Details FOR EACH ROW
+  INSERT INTO Order_Details_Deleted VALUES (OLD.OrderID, OLD.ProductID, UTC_TIMESTAMP(6))//
+DELIMITER ;

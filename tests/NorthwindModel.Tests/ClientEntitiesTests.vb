@@ -4,6 +4,14 @@ Public Class ClientEntitiesTests
 
     Private ReadOnly ctx As New ClientEntities("Server=127.0.0.1;Port=3306;User ID=northwind;Password=northwind;Database=Northwind")
 
+    Public Sub New()
+        ' The seed as the schema file lays it (the synchronization tests change the database).
+        Dim p As Process = Process.Start(New ProcessStartInfo("bash", "-c ""mariadb -h127.0.0.1 -unorthwind -pnorthwind < ../../005_NorthwindModel/db/Northwind.sql""") With {
+            .UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory})
+        p.WaitForExit()
+        Assert.Equal(0, p.ExitCode)
+    End Sub
+
     <Fact>
     Public Sub EntitySetsAndRelationshipsFromBothEnds()
         Assert.Equal({3, 4, 5, 6, 5, 6, 3, 2}, {ctx.Categories.Count(), ctx.Customers.Count(), ctx.Employees.Count(), ctx.Order_Details.Count(),
