@@ -1,0 +1,150 @@
+Imports System.Configuration
+Imports MySqlConnector
+
+Public Class FormTests
+    Implements IDisposable
+
+    Private Const Nwind As String = "Server=127.0.0.1;Port=3306;User ID=northwind;Password=northwind;Database=NwindLINQ"
+    Private ReadOnly frm As frmLINQ2SQL
+    Private ReadOnly answered As New List(Of String)
+    Private ReadOnly answerer As New Timer With {.Interval = 100}
+    Private answer As String
+
+    Public Sub New()
+        Dim p As Process = Process.Start(New ProcessStartInfo("bash", "-c ""mariadb -h127.0.0.1 -unorthwind -pnorthwind < ../../006_LINQ2SQL/db/NwindLINQ.sql""") With {
+            .UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory})
+        p.WaitForExit()
+        ' Mono's settings read the runner's configuration, so the setting is given its value here.
+        Dim settings = DirectCast(GetType(NwindLINQDataContext).Assembly.GetType("LINQ2SQL.My.MySettings").GetProperty("Default").GetValue(Nothing, Nothing), ApplicationSettingsBase)
+        settings("NorthwindConnectionString") = Nwind
+        ' Message boxes are answered with the button named in answer, and their captions kept.
+        AddHandler answerer.Tick, Sub()
+                                      For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                          If f.GetType().Name.Contains("MessageBox") Then
+                                              answered.Add(f.Text)
+                                              f.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = answer).PerformClick()
+                                          End If
+                                      Next
+                                  End Sub
+        answerer.Start()
+        frm = Program.CreateForm()
+        frm.Show()
+        Settle()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        answerer.Stop()
+        frm.Close()
+    End Sub
+
+    Private Shared Sub Settle()
+        For i As Integer = 1 To 20
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Next
+    End Sub
+
+    Private Shared Function Sql(ByVal text As String) As Object
+        Using conn As New MySqlConnection(Nwind)
+            conn.Open()
+            Return New MySqlCommand(text, conn).ExecuteScalar()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub LoadsTheTablesAndMovesThroughTheCustomers()
+        Assert.Equal(7, frm.CustomerBindingSource.Count)
+        Assert.Equal("BERLI", frm.CustomerIDTextBox.Text)
+        Assert.Equal({11069, 11070}, frm.OrdersBindingSource.List.Cast(Of Order_)().Select(Function(o) o.OrderID))
+        Assert.Equal(11069, frm.Order_DetailsBindingSource.List.Cast(Of Order_Detail)().Single().OrderID)
+        Assert.Contains("SELECT [CustomerID]", frm.txtLog.Text)
+
+        frm.btnMoveNext.PerformClick()
+        Assert.Equal("BLUEB", frm.CustomerIDTextBox.Text)
+        Assert.Equal(3, frm.OrdersBindingSource.Count)
+        frm.btnMoveLast.PerformClick()
+        Assert.Equal("TORON", frm.CustomerIDTextBox.Text)
+        frm.btnMovePrevious.PerformClick()
+        Assert.Equal("SUMMI", frm.CustomerIDTextBox.Text)
+        frm.OrdersBindingSource.Position = 1
+        Settle()
+        Assert.Equal({28, 43}, frm.Order_DetailsBindingSource.List.Cast(Of Order_Detail)().Select(Function(d) d.ProductID))
+        frm.btnMoveFirst.PerformClick()
+        Assert.Equal("BERLI", frm.CustomerIDTextBox.Text)
+
+        answer = "OK"
+        frm.btnInsert.PerformClick()
+        Assert.Equal({"Beta 1 INSERT with Autoincrement Problem"}, answered)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateMovesTheOrdersDatesThroughTheProcedures()
+        frm.btnUpdate.PerformClick()
+        Settle()
+        Assert.Equal(#5/5/1998#, CDate(Sql("SELECT OrderDate FROM Orders WHERE OrderID = 11069")))
+        Assert.Equal(#5/5/1998#, frm.OrdersBindingSource.List.Cast(Of Order_)().First().OrderDate)
+        Assert.Contains("uspUpdateOrder", frm.txtLog.Text)
+        Assert.Contains("uspUpdateOrder_Detail", frm.txtLog.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AddedRowsAreSubmittedAndDeletedAboveTheCutOff()
+        ' As the grid does for a user, the new row becomes the current one. No messages are handled
+        ' until the submit: Mono's own grid would turn the position change into an added row of its own.
+        frm.OrdersBindingSource.AddNew()
+        frm.OrdersBindingSource.Position = 2
+        frm.Order_DetailsBindingSource.AddNew()
+        Assert.Equal(1, frm.Order_DetailsBindingSource.Count)
+        frm.btnSubmitChanges.PerformClick()
+        Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM Orders WHERE OrderID > 11077 AND CustomerID = 'BERLI'")))
+        Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM `Order Details` WHERE OrderID > 11077")))
+
+        answer = "Cancel"
+        frm.btnDelete.PerformClick()
+        Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM Orders WHERE OrderID > 11077")))
+        answer = "Yes"
+        frm.btnDelete.PerformClick()
+        Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM Orders WHERE OrderID > 11077")))
+        Assert.Equal(14L, CLng(Sql("SELECT COUNT(*) FROM Orders")))
+        Assert.Equal(20L, CLng(Sql("SELECT COUNT(*) FROM `Order Details`")))
+    End Sub
+
+    <Fact>
+    Public Sub AnEditedContactIsSavedAndAConflictIsResolvedAsChosen()
+        ' As a user does: type, then leave the field, which writes the value to the customer.
+        frm.ContactNameTextBox.Text = "Jonas Becker"
+        frm.ContactNameTextBox.DataBindings("Text").WriteValue()
+        Assert.True(frm.btnSubmitChanges.Enabled)
+        frm.btnSubmitChanges.PerformClick()
+        Assert.Equal("Jonas Becker", Sql("SELECT ContactName FROM Customers WHERE CustomerID = 'BERLI'"))
+
+        Sql("UPDATE Customers SET ContactName = 'Lena Vogel', City = 'Potsdam' WHERE CustomerID = 'BERLI'")
+        frm.ContactNameTextBox.Text = "Jonas Weber"
+        frm.ContactNameTextBox.DataBindings("Text").WriteValue()
+        answer = "Yes"
+        frm.btnSubmitChanges.PerformClick()
+        Assert.Equal(2, answered.Count)
+        Assert.Equal("Jonas Weber", Sql("SELECT ContactName FROM Customers WHERE CustomerID = 'BERLI'"))
+        Assert.Equal("Potsdam", Sql("SELECT City FROM Customers WHERE CustomerID = 'BERLI'"))
+    End Sub
+
+    <Fact>
+    Public Sub NewOrdersAndDetailsGetValuesInTheirRanges()
+        Randomize(7)
+        For i As Integer = 1 To 300
+            Dim o As Order_ = frm.GetNewOrder()
+            Assert.InRange(o.EmployeeID, 1, 9)
+            Assert.InRange(o.ShipVia, 1, 3)
+            Assert.InRange(o.Freight.Value, 10D, 60D)
+            Assert.Equal(Date.Today.AddDays(14), o.RequiredDate.Value)
+            Assert.Equal("BERLI", o.CustomerID)
+            Dim d As Order_Detail = frm.GetNewDetail()
+            Assert.InRange(d.ProductID, 1, 77)
+            Assert.InRange(d.Quantity, 1S, 51S)
+            Assert.InRange(d.UnitPrice, 1D, 76D)
+            Dim expected As Single = If(d.Quantity >= 50, 0.2F, If(d.Quantity >= 25, 0.15F, If(d.Quantity >= 10, 0.1F, If(d.Quantity >= 5, 0.05F, 0F))))
+            Assert.Equal(expected, d.Discount)
+        Next
+    End Sub
+
+End Class
