@@ -114,9 +114,18 @@ Namespace System.Data.Linq
         ' ---- reading ----
 
         Friend Function Query(ByVal meta As MetaTable, ByVal columns As List(Of MetaColumn), ByVal values As IList(Of Object)) As List(Of Object)
-            Dim sql As String = "SELECT " & String.Join(", ", meta.Columns.Select(Function(c) "[" & c.Name & "]")) & " FROM " & meta.TableName
+            Dim sql As String = SelectAll(meta)
             If columns IsNot Nothing Then sql &= " WHERE " & Where(columns, 0)
             Return Rows(sql, values).Select(Function(row) Materialize(meta, row)).ToList()
+        End Function
+
+        Private Shared Function SelectAll(ByVal meta As MetaTable) As String
+            Return "SELECT " & String.Join(", ", meta.Columns.Select(Function(c) "[" & c.Name & "]")) & " FROM " & meta.TableName
+        End Function
+
+        ' The table's row with the given key values, or Nothing.
+        Private Function RowByKey(ByVal meta As MetaTable, ByVal keyValues As IEnumerable(Of Object)) As Object()
+            Return Rows(SelectAll(meta) & " WHERE " & Where(meta.Keys, 0), keyValues.ToList()).FirstOrDefault()
         End Function
 
         Private Function Identity(ByVal t As Type) As Dictionary(Of String, Object)
@@ -295,9 +304,7 @@ Namespace System.Data.Linq
 
         ' No row hit: the database row, if it still stands, tells which members changed there.
         Private Sub Conflict(ByVal meta As MetaTable, ByVal entity As Object, ByVal t As Tracking)
-            Dim keys As List(Of MetaColumn) = meta.Keys
-            Dim row As Object() = Rows("SELECT " & String.Join(", ", meta.Columns.Select(Function(c) "[" & c.Name & "]")) & " FROM " & meta.TableName &
-                                       " WHERE " & Where(keys, 0), keys.Select(Function(c) t.Original(meta.Columns.IndexOf(c))).ToList()).FirstOrDefault()
+            Dim row As Object() = RowByKey(meta, meta.Keys.Select(Function(c) t.Original(meta.Columns.IndexOf(c))))
             Dim members As New List(Of MemberChangeConflict)
             If row IsNot Nothing Then
                 For i As Integer = 0 To meta.Columns.Count - 1
@@ -369,9 +376,7 @@ Namespace System.Data.Linq
 
         ' Reads the row back, so that the columns the database sets reach the entity.
         Private Sub Refresh(ByVal meta As MetaTable, ByVal entity As Object)
-            Dim keys As List(Of MetaColumn) = meta.Keys
-            Dim row As Object() = Rows("SELECT " & String.Join(", ", meta.Columns.Select(Function(c) "[" & c.Name & "]")) & " FROM " & meta.TableName &
-                                       " WHERE " & Where(keys, 0), keys.Select(Function(c) c.GetValue(entity)).ToList()).FirstOrDefault()
+            Dim row As Object() = RowByKey(meta, meta.Keys.Select(Function(c) c.GetValue(entity)))
             If row Is Nothing Then Return
             For i As Integer = 0 To meta.Columns.Count - 1
                 meta.Columns(i).SetValue(entity, row(i))

@@ -266,9 +266,15 @@ Namespace Microsoft.Synchronization.Data
             Return Rows("SELECT COLUMN_NAME FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = @p0", {table}).Select(Function(r) CStr(r("COLUMN_NAME"))).ToList()
         End Function
 
+        Private ReadOnly keyColumns As New Dictionary(Of String, List(Of String))(StringComparer.OrdinalIgnoreCase)
+
+        ' A table's primary key columns, read once a session.
         Public Function Keys(ByVal table As String) As List(Of String)
-            Return Rows("SELECT COLUMN_NAME FROM information_schema.KEY_COLUMN_USAGE WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = @p0 " &
-                        "AND CONSTRAINT_NAME = 'PRIMARY' ORDER BY ORDINAL_POSITION", {table}).Select(Function(r) CStr(r("COLUMN_NAME"))).ToList()
+            If Not keyColumns.ContainsKey(table) Then
+                keyColumns(table) = Rows("SELECT COLUMN_NAME FROM information_schema.KEY_COLUMN_USAGE WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = @p0 " &
+                                         "AND CONSTRAINT_NAME = 'PRIMARY' ORDER BY ORDINAL_POSITION", {table}).Select(Function(r) CStr(r("COLUMN_NAME"))).ToList()
+            End If
+            Return keyColumns(table)
         End Function
 
         Public Function KeyWhere(ByVal table As String) As String
