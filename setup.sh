@@ -27,8 +27,13 @@ for f in 0*/db/*.sql; do
   [ -e "$f" ] && sql < "$f"
 done
 cp stubs/AnalysisServices/seed-store.xml .data/amo-store.xml
-if ! xdpyinfo -display :99 >/dev/null 2>&1 && ! [ -e /tmp/.X11-unix/X99 ]; then
+# A socket that nothing answers on (an Xvfb killed with an earlier run) is stale: start anew.
+if ! python3 -c "import socket; socket.socket(socket.AF_UNIX).connect('/tmp/.X11-unix/X99')" 2>/dev/null; then
+  rm -f /tmp/.X99-lock /tmp/.X11-unix/X99
   Xvfb :99 -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 &
-  sleep 1
+  for i in $(seq 1 20); do
+    [ -e /tmp/.X11-unix/X99 ] && break
+    sleep 0.5
+  done
 fi
 echo "services ready: MariaDB on 127.0.0.1:3306, Xvfb on DISPLAY=:99"
