@@ -7,7 +7,9 @@
 ' - when the current customer or order becomes another one, the grids that follow it are let
 '   go before the lists under them are replaced (and the orders go back to their first row, on
 '   which the details depend), and bound again once the change is through; a grid also finds
-'   its columns' properties only when its DataSource is set.
+'   its columns' properties only when its DataSource is set;
+' - the form's PositionChanged handlers run only on a move, after the text boxes show the new
+'   row, and the orders' one once a grid's click is through (RaiseOnMovesOnly).
 Module Program
 
     <STAThread()>
@@ -48,7 +50,34 @@ Module Program
         frm.Order_DetailsBindingSource.DataSource = Nothing
         frm.OrdersBindingSource.DataSource = Nothing
         AddHandler frm.Load, Sub() rebind()
+        RaiseOnMovesOnly(frm, frm.CustomerBindingSource, "CustomerBindingSource_PositionChanged", False)
+        RaiseOnMovesOnly(frm, frm.OrdersBindingSource, "OrdersBindingSource_PositionChanged", True)
         Return frm
     End Function
+
+    ' The form's PositionChanged handlers reload the grids in Queries mode. Mono differs from .NET
+    ' three ways here, so the handler is called through this:
+    ' - it raises PositionChanged on every reset of a list, also when the position stays (loading
+    '   the details resets the orders, whose handler would load the details again, endlessly);
+    ' - it raises it before the bound text boxes show the new row (the orders query reads them);
+    ' - an orders grid that moves the position on a click still works on its rows afterwards, so
+    '   the orders handler, which resets that grid, runs once the click is through.
+    Private Sub RaiseOnMovesOnly(ByVal frm As frmLINQ2SQL, ByVal source As BindingSource, ByVal handlerName As String, ByVal afterward As Boolean)
+        Dim handler = DirectCast([Delegate].CreateDelegate(GetType(EventHandler), frm, handlerName), EventHandler)
+        RemoveHandler source.PositionChanged, handler
+        Dim last As Integer = source.Position
+        AddHandler source.PositionChanged, Sub(sender As Object, e As EventArgs)
+                                               If source.Position = last Then Return
+                                               last = source.Position
+                                               For Each b As Binding In source.CurrencyManager.Bindings
+                                                   b.ReadValue()
+                                               Next
+                                               If afterward AndAlso frm.IsHandleCreated Then
+                                                   frm.BeginInvoke(handler, sender, e)
+                                               Else
+                                                   handler(sender, e)
+                                               End If
+                                           End Sub
+    End Sub
 
 End Module

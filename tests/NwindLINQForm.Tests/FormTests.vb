@@ -78,6 +78,30 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub QueriesAndProcedureModesLoadTheUsaCustomers()
+        ' Loading a current order's details resets the orders, so Mono's PositionChanged on every
+        ' reset would recurse here.
+        frm.optLinqQueries.Checked = True
+        frm.btnReload.PerformClick()
+        Settle()
+        Assert.Equal({"BLUEB", "CANYO", "SUMMI"}, frm.CustomerBindingSource.List.Cast(Of Customer)().Select(Function(c) c.CustomerID))
+        Assert.Equal({11076, 11065, 11064}, frm.OrdersBindingSource.List.Cast(Of Order_)().Select(Function(o) o.OrderID))
+        Assert.Equal(11076, frm.Order_DetailsBindingSource.List.Cast(Of Order_Detail)().Single().OrderID)
+
+        frm.btnMoveNext.PerformClick()
+        Assert.Equal({11074, 11066}, frm.OrdersBindingSource.List.Cast(Of Order_)().Select(Function(o) o.OrderID))
+        frm.OrdersBindingSource.Position = 1
+        Settle()
+        Assert.Equal({16, 19}, frm.Order_DetailsBindingSource.List.Cast(Of Order_Detail)().Select(Function(d) d.ProductID))
+
+        frm.optLinqSproc.Checked = True
+        frm.btnReload.PerformClick()
+        Settle()
+        Assert.Contains("-- @Country: [USA]", frm.txtLog.Text)
+        Assert.Equal(3, frm.CustomerBindingSource.Count)
+    End Sub
+
+    <Fact>
     Public Sub UpdateMovesTheOrdersDatesThroughTheProcedures()
         frm.btnUpdate.PerformClick()
         Settle()
