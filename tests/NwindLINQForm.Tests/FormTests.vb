@@ -134,6 +134,22 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub AnOrderRowIsDeletedWithItsDetailsOnlyWhenConfirmed()
+        ' Mono's grid deletes a row without raising UserDeletingRow, so the test raises it as the
+        ' grid does on .NET when the user presses Delete on a row.
+        Dim deleting = Sub() GetType(DataGridView).GetMethod("OnUserDeletingRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.OrdersDataGridView, {New DataGridViewRowCancelEventArgs(frm.OrdersDataGridView.Rows(1))})
+        answer = "No"
+        deleting()
+        Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM Orders WHERE OrderID = 11070")))
+        answer = "Yes"
+        deleting()
+        Assert.Equal({"Preparing to Delete OrderID 11070", "Preparing to Delete OrderID 11070"}, answered)
+        Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM Orders WHERE OrderID = 11070")))
+        Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM `Order Details` WHERE OrderID = 11070")))
+        Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM `Order Details` WHERE OrderID = 11069")))
+    End Sub
+
+    <Fact>
     Public Sub AnEditedContactIsSavedAndAConflictIsResolvedAsChosen()
         ' As a user does: type, then leave the field, which writes the value to the customer.
         frm.ContactNameTextBox.Text = "Jonas Becker"
