@@ -9,7 +9,8 @@
 '   which the details depend), and bound again once the change is through; a grid also finds
 '   its columns' properties only when its DataSource is set;
 ' - the form's PositionChanged handlers run only on a move, after the text boxes show the new
-'   row, and the orders' one once a grid's click is through (RaiseOnMovesOnly).
+'   row, and the orders' one once a grid's click is through (RaiseOnMovesOnly);
+' - the orders grid's Delete key asks the form first (DeleteKeyFilter).
 Module Program
 
     <STAThread()>
@@ -52,6 +53,7 @@ Module Program
         AddHandler frm.Load, Sub() rebind()
         RaiseOnMovesOnly(frm, frm.CustomerBindingSource, "CustomerBindingSource_PositionChanged", False)
         RaiseOnMovesOnly(frm, frm.OrdersBindingSource, "OrdersBindingSource_PositionChanged", True)
+        Application.AddMessageFilter(New DeleteKeyFilter With {.Grid = frm.OrdersDataGridView, .Deleted = release})
         Return frm
     End Function
 
@@ -79,5 +81,28 @@ Module Program
                                                End If
                                            End Sub
     End Sub
+
+    ' Mono's grid removes the selected rows on the Delete key without raising UserDeletingRow, whose
+    ' handler asks for the confirmation. The key is taken here first and the event raised, as the
+    ' grid raises it on .NET; a cancelled row stays. The grid loses its other rows as it removes
+    ' one, so it is bound again afterwards.
+    Private NotInheritable Class DeleteKeyFilter
+        Implements IMessageFilter
+
+        Public Grid As DataGridView
+        Public Deleted As Action(Of Boolean)
+
+        Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+            If m.Msg <> &H100 OrElse CInt(m.WParam) <> Keys.Delete OrElse Grid.IsDisposed OrElse m.HWnd <> Grid.Handle Then Return False
+            For Each row As DataGridViewRow In Grid.SelectedRows
+                If row.IsNewRow Then Continue For
+                Dim e As New DataGridViewRowCancelEventArgs(row)
+                GetType(DataGridView).GetMethod("OnUserDeletingRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid, New Object() {e})
+                If e.Cancel Then Return True
+            Next
+            Grid.BeginInvoke(Deleted, True)
+            Return False
+        End Function
+    End Class
 
 End Module

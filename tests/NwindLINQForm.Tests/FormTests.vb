@@ -135,17 +135,22 @@ Public Class FormTests
 
     <Fact>
     Public Sub AnOrderRowIsDeletedWithItsDetailsOnlyWhenConfirmed()
-        ' Mono's grid deletes a row without raising UserDeletingRow, so the test raises it as the
-        ' grid does on .NET when the user presses Delete on a row.
-        Dim deleting = Sub() GetType(DataGridView).GetMethod("OnUserDeletingRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.OrdersDataGridView, {New DataGridViewRowCancelEventArgs(frm.OrdersDataGridView.Rows(1))})
-        answer = "No"
-        deleting()
-        Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM Orders WHERE OrderID = 11070")))
+        ' As a user does: select an order row, press Delete (the key goes to the application's
+        ' message filters first) and answer the confirmation.
+        Dim pressDelete = Sub(row As Integer)
+                              frm.OrdersDataGridView.ClearSelection()
+                              frm.OrdersDataGridView.Rows(row).Selected = True
+                              Application.FilterMessage(Message.Create(frm.OrdersDataGridView.Handle, &H100, New IntPtr(Keys.Delete), IntPtr.Zero))
+                              Settle()
+                          End Sub
         answer = "Yes"
-        deleting()
-        Assert.Equal({"Preparing to Delete OrderID 11070", "Preparing to Delete OrderID 11070"}, answered)
+        pressDelete(1)
+        Assert.Equal({"Preparing to Delete OrderID 11070"}, answered)
         Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM Orders WHERE OrderID = 11070")))
         Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM `Order Details` WHERE OrderID = 11070")))
+        answer = "No"
+        pressDelete(0)
+        Assert.Equal(2, answered.Count)
         Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM `Order Details` WHERE OrderID = 11069")))
     End Sub
 
