@@ -7,7 +7,8 @@
 ' - when the current customer or order becomes another one, the grids that follow it are let
 '   go before the lists under them are replaced (and the orders go back to their first row, on
 '   which the details depend), and bound again once the change is through; a grid also finds
-'   its columns' properties only when its DataSource is set;
+'   its columns' properties only when its DataSource is set; a reload, which replaces the
+'   customers, does the same first;
 ' - the form's PositionChanged handlers run only on a move, after the text boxes show the new
 '   row, and the orders' one once a grid's click is through (RaiseOnMovesOnly);
 ' - the orders grid's Delete key asks the form first (DeleteKeyFilter).
@@ -54,6 +55,13 @@ Module Program
         RaiseOnMovesOnly(frm, frm.CustomerBindingSource, "CustomerBindingSource_PositionChanged", False)
         RaiseOnMovesOnly(frm, frm.OrdersBindingSource, "OrdersBindingSource_PositionChanged", True)
         Application.AddMessageFilter(New DeleteKeyFilter With {.Grid = frm.OrdersDataGridView, .Deleted = release})
+        Dim reload = DirectCast([Delegate].CreateDelegate(GetType(EventHandler), frm, "btnReload_Click"), EventHandler)
+        RemoveHandler frm.btnReload.Click, reload
+        AddHandler frm.btnReload.Click, Sub(sender As Object, e As EventArgs)
+                                            release(True)
+                                            If frm.OrdersBindingSource.Count > 0 Then frm.OrdersBindingSource.Position = 0
+                                            reload(sender, e)
+                                        End Sub
         Return frm
     End Function
 

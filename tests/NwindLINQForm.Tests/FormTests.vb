@@ -80,7 +80,11 @@ Public Class FormTests
     <Fact>
     Public Sub QueriesAndProcedureModesLoadTheUsaCustomers()
         ' Loading a current order's details resets the orders, so Mono's PositionChanged on every
-        ' reset would recurse here.
+        ' reset would recurse here. Two orders added first, the last one current as the grid leaves
+        ' it, put the orders at a position beyond the first USA customer's orders.
+        frm.OrdersBindingSource.AddNew()
+        frm.OrdersBindingSource.AddNew()
+        frm.OrdersBindingSource.MoveLast()
         frm.optLinqQueries.Checked = True
         frm.btnReload.PerformClick()
         Settle()
