@@ -45,6 +45,8 @@ Namespace System.Data.Linq
         Private transaction As IDbTransaction
         Private ReadOnly tables As New Dictionary(Of Type, Object)
         Friend ReadOnly Tracked As New Dictionary(Of Object, Tracking)(New ReferenceComparer())
+        ' Entities whose deletion was submitted; an EntitySet that still holds one does not insert it.
+        Private ReadOnly Removed As New HashSet(Of Object)(New ReferenceComparer())
         Private ReadOnly identities As New Dictionary(Of Type, Dictionary(Of String, Object))
 
         Public Property Log As IO.TextWriter
@@ -194,7 +196,7 @@ Namespace System.Data.Linq
                     Dim d As IDeferred = DirectCast(a.Field.GetValue(e), IDeferred)
                     If Not d.IsLoaded OrElse d.Loaded Is Nothing Then Continue For
                     For Each r As Object In If(a.IsSet, DirectCast(d.Loaded, IEnumerable).Cast(Of Object)(), {d.Loaded})
-                        If Not Tracked.ContainsKey(r) Then
+                        If Not Tracked.ContainsKey(r) AndAlso Not Removed.Contains(r) Then
                             Tracked(r) = New Tracking With {.State = EntityState.New}
                             queue.Enqueue(r)
                         End If
@@ -275,6 +277,7 @@ Namespace System.Data.Linq
                 Dim meta As MetaTable = MetaTable.Get(p.Key.GetType())
                 If p.Value.State = EntityState.Deleted Then
                     Tracked.Remove(p.Key)
+                    Removed.Add(p.Key)
                     Identity(meta.Type).Remove(MetaTable.KeyString(meta.Columns.Select(Function(c, i) p.Value.Original(i)).Where(Function(v, i) meta.Columns(i).Attr.IsPrimaryKey)))
                 Else
                     p.Value.State = EntityState.Unchanged

@@ -52,6 +52,9 @@ Public Class ClientDataContextTests
         db.SubmitChanges()
         Assert.Empty(New ClientDataContext(Client).Orders.Where(Function(o) o.OrderID = order.OrderID))
         Assert.Empty(New ClientDataContext(Client).Order_Details.Where(Function(d) d.OrderID = order.OrderID))
+        ' greal.Orders still holds the deleted order; a later submit does not insert it again.
+        db.SubmitChanges()
+        Assert.Empty(New ClientDataContext(Client).Orders.Where(Function(o) o.OrderID = order.OrderID))
     End Sub
 
     <Fact>
