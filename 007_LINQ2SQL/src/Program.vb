@@ -11,7 +11,8 @@
 '   customers, does the same first;
 ' - the form's PositionChanged handlers run only on a move, after the text boxes show the new
 '   row, and the orders' one once a grid's click is through (RaiseOnMovesOnly);
-' - the orders grid's Delete key asks the form first (DeleteKeyFilter).
+' - a click on a grid's new row adds one row, and the orders grid's Delete key asks the form
+'   first (GridInputFilter).
 Module Program
 
     <STAThread()>
@@ -54,7 +55,8 @@ Module Program
         AddHandler frm.Load, Sub() rebind()
         RaiseOnMovesOnly(frm, frm.CustomerBindingSource, "CustomerBindingSource_PositionChanged", False)
         RaiseOnMovesOnly(frm, frm.OrdersBindingSource, "OrdersBindingSource_PositionChanged", True)
-        Application.AddMessageFilter(New DeleteKeyFilter With {.Grid = frm.OrdersDataGridView, .Deleted = release})
+        Application.AddMessageFilter(New GridInputFilter With {.Grid = frm.OrdersDataGridView, .Source = frm.OrdersBindingSource, .Release = release, .Orders = True})
+        Application.AddMessageFilter(New GridInputFilter With {.Grid = frm.Order_DetailsDataGridView, .Source = frm.Order_DetailsBindingSource, .Release = release})
         Dim reload = DirectCast([Delegate].CreateDelegate(GetType(EventHandler), frm, "btnReload_Click"), EventHandler)
         RemoveHandler frm.btnReload.Click, reload
         AddHandler frm.btnReload.Click, Sub(sender As Object, e As EventArgs)
@@ -90,25 +92,40 @@ Module Program
                                            End Sub
     End Sub
 
-    ' Mono's grid removes the selected rows on the Delete key without raising UserDeletingRow, whose
-    ' handler asks for the confirmation. The key is taken here first and the event raised, as the
-    ' grid raises it on .NET; a cancelled row stays. The grid loses its other rows as it removes
-    ' one, so it is bound again afterwards.
-    Private NotInheritable Class DeleteKeyFilter
+    ' Two inputs that Mono's grid handles unlike .NET's:
+    ' - it adds a row as soon as its new row is entered, and a second one as it moves onto the
+    '   first: a click on the new row is taken here and adds the one row that the form fills in,
+    '   with the grid let go meanwhile (it would put the row after its new row);
+    ' - it removes the selected rows on the Delete key without raising UserDeletingRow, whose
+    '   handler (the orders') asks for the confirmation: the event is raised here first, as the
+    '   grid raises it on .NET, and a cancelled row stays. The grid loses its other rows as it
+    '   removes one, so it is bound again afterwards.
+    Private NotInheritable Class GridInputFilter
         Implements IMessageFilter
 
         Public Grid As DataGridView
-        Public Deleted As Action(Of Boolean)
+        Public Source As BindingSource
+        Public Release As Action(Of Boolean)
+        Public Orders As Boolean
 
         Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
-            If m.Msg <> &H100 OrElse CInt(m.WParam) <> Keys.Delete OrElse Grid.IsDisposed OrElse m.HWnd <> Grid.Handle Then Return False
+            If Grid.IsDisposed OrElse m.HWnd <> Grid.Handle Then Return False
+            If m.Msg = &H201 Then
+                Dim lParam As Integer = m.LParam.ToInt32()
+                If Grid.NewRowIndex < 0 OrElse Grid.HitTest(lParam And &HFFFF, lParam >> 16).RowIndex <> Grid.NewRowIndex Then Return False
+                Release(Orders)
+                Source.Position = Source.IndexOf(Source.AddNew())
+                Source.EndEdit()
+                Return True
+            End If
+            If m.Msg <> &H100 OrElse CInt(m.WParam) <> Keys.Delete OrElse Not Orders Then Return False
             For Each row As DataGridViewRow In Grid.SelectedRows
                 If row.IsNewRow Then Continue For
                 Dim e As New DataGridViewRowCancelEventArgs(row)
                 GetType(DataGridView).GetMethod("OnUserDeletingRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid, New Object() {e})
                 If e.Cancel Then Return True
             Next
-            Grid.BeginInvoke(Deleted, True)
+            Grid.BeginInvoke(Release, True)
             Return False
         End Function
     End Class

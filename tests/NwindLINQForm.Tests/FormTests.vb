@@ -117,11 +117,14 @@ Public Class FormTests
 
     <Fact>
     Public Sub AddedRowsAreSubmittedAndDeletedAboveTheCutOff()
-        ' As the grid does for a user, the new row becomes the current one. No messages are handled
-        ' until the submit: Mono's own grid would turn the position change into an added row of its own.
-        frm.OrdersBindingSource.AddNew()
-        frm.OrdersBindingSource.Position = 2
-        frm.Order_DetailsBindingSource.AddNew()
+        ' As a user does: a click on the orders' new row, then on the new order's details' new row.
+        ' The application's message filters see a click first.
+        For Each grid As DataGridView In {frm.OrdersDataGridView, frm.Order_DetailsDataGridView}
+            Dim cell = grid.GetCellDisplayRectangle(0, grid.NewRowIndex, False)
+            Application.FilterMessage(Message.Create(grid.Handle, &H201, IntPtr.Zero, New IntPtr((cell.Top + 5) << 16 Or (cell.Left + 5))))
+            Settle()
+        Next
+        Assert.Equal(3, frm.OrdersBindingSource.Count)
         Assert.Equal(1, frm.Order_DetailsBindingSource.Count)
         frm.btnSubmitChanges.PerformClick()
         Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM Orders WHERE OrderID > 11077 AND CustomerID = 'BERLI'")))
