@@ -1,14 +1,16 @@
 ' Starts frmLINQ2SQL, with adaptations to Mono's data binding. Mono's CurrencyManager tells the
 ' chained BindingSources and the grids about a new list before it moves its position onto it,
 ' so a chained source or a grid that then reads the current row fails when the new list is
-' shorter than the old position, or when the parent still stands at -1. Hence:
-' - the designer's chain is undone before the form loads (the customers are still at -1);
-'   LoadFromTables chains the sources again;
+' shorter than the old position. Hence:
+' - an orders or details list that is replaced by one that ends before the position (the
+'   customer's last order deleted, a new order's empty details), or a list with rows that
+'   replaces an empty one under a current parent row, has its position set right (Refresh)
+'   before the grid or the chained details read it;
 ' - when the current customer or order becomes another one, the grids that follow it are let
 '   go before the lists under them are replaced (and the orders go back to their first row, on
 '   which the details depend), and bound again once the change is through; a grid also finds
 '   its columns' properties only when its DataSource is set; a reload, which replaces the
-'   customers, does the same first;
+'   customers, does the same first, from the first customer;
 ' - the form's PositionChanged handlers run only on a move, after the text boxes show the new
 '   row, and the orders' one once a grid's click is through (RaiseOnMovesOnly);
 ' - a click on a grid's new row adds one row, and the orders grid's Delete key asks the form
@@ -48,11 +50,13 @@ Module Program
                                                                 order = frm.OrdersBindingSource.Current
                                                                 release(False)
                                                             End Sub
-        frm.OrdersDataGridView.DataSource = Nothing
-        frm.Order_DetailsDataGridView.DataSource = Nothing
+        ' The details source is let go here; LoadFromTables chains it again after the handler below,
+        ' so that the handler runs before the details read the orders.
         frm.Order_DetailsBindingSource.DataSource = Nothing
-        frm.OrdersBindingSource.DataSource = Nothing
-        AddHandler frm.Load, Sub() rebind()
+        For Each source As BindingSource In {frm.OrdersBindingSource, frm.Order_DetailsBindingSource}
+            Dim cm As CurrencyManager = source.CurrencyManager, parent = If(source Is frm.OrdersBindingSource, frm.CustomerBindingSource, frm.OrdersBindingSource)
+            AddHandler cm.MetaDataChanged, Sub() If cm.Position >= cm.Count OrElse (cm.Position < 0 AndAlso parent.Position >= 0) Then cm.Refresh()
+        Next
         RaiseOnMovesOnly(frm, frm.CustomerBindingSource, "CustomerBindingSource_PositionChanged", False)
         RaiseOnMovesOnly(frm, frm.OrdersBindingSource, "OrdersBindingSource_PositionChanged", True)
         Application.AddMessageFilter(New GridInputFilter With {.Grid = frm.OrdersDataGridView, .Source = frm.OrdersBindingSource, .Release = release, .Orders = True})
@@ -61,6 +65,7 @@ Module Program
         RemoveHandler frm.btnReload.Click, reload
         AddHandler frm.btnReload.Click, Sub(sender As Object, e As EventArgs)
                                             release(True)
+                                            frm.CustomerBindingSource.Position = 0
                                             If frm.OrdersBindingSource.Count > 0 Then frm.OrdersBindingSource.Position = 0
                                             reload(sender, e)
                                         End Sub

@@ -51,8 +51,22 @@ Public Class FormTests
         End Using
     End Function
 
+    ' A message goes to the application's message filters first, then, unless one takes it, to
+    ' the grid, as the message loop sends it.
+    Private Shared Sub Send(ByVal grid As DataGridView, ByVal msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer)
+        Dim m As Message = Message.Create(grid.Handle, msg, New IntPtr(wParam), New IntPtr(lParam))
+        If Not Application.FilterMessage(m) Then GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, New Object() {m})
+        Settle()
+    End Sub
+
+    Private Shared Sub ClickNewRow(ByVal grid As DataGridView)
+        Dim cell = grid.GetCellDisplayRectangle(0, grid.NewRowIndex, False)
+        Send(grid, &H201, 0, (cell.Top + 5) << 16 Or (cell.Left + 5))
+    End Sub
+
     <Fact>
     Public Sub LoadsTheTablesAndMovesThroughTheCustomers()
+        Assert.False(frm.btnSubmitChanges.Enabled)
         Assert.Equal(7, frm.CustomerBindingSource.Count)
         Assert.Equal("BERLI", frm.CustomerIDTextBox.Text)
         Assert.Equal({11069, 11070}, frm.OrdersBindingSource.List.Cast(Of Order_)().Select(Function(o) o.OrderID))
@@ -80,10 +94,13 @@ Public Class FormTests
     <Fact>
     Public Sub QueriesAndProcedureModesLoadTheUsaCustomers()
         ' Loading a current order's details resets the orders, so Mono's PositionChanged on every
-        ' reset would recurse here. Two orders added first, the last one current as the grid leaves
-        ' it, put the orders at a position beyond the first USA customer's orders.
-        frm.OrdersBindingSource.AddNew()
-        frm.OrdersBindingSource.AddNew()
+        ' reset would recurse here. The last customer, and three orders added, the last one current
+        ' as the grid leaves it, put the customers and the orders at positions beyond the USA
+        ' customers and the first one's orders.
+        frm.btnMoveLast.PerformClick()
+        For i As Integer = 1 To 3
+            frm.OrdersBindingSource.AddNew()
+        Next
         frm.OrdersBindingSource.MoveLast()
         frm.optLinqQueries.Checked = True
         frm.btnReload.PerformClick()
@@ -91,6 +108,13 @@ Public Class FormTests
         Assert.Equal({"BLUEB", "CANYO", "SUMMI"}, frm.CustomerBindingSource.List.Cast(Of Customer)().Select(Function(c) c.CustomerID))
         Assert.Equal({11076, 11065, 11064}, frm.OrdersBindingSource.List.Cast(Of Order_)().Select(Function(o) o.OrderID))
         Assert.Equal(11076, frm.Order_DetailsBindingSource.List.Cast(Of Order_Detail)().Single().OrderID)
+
+        ' A new order there is a row of the query's list, and gets a new detail row.
+        frm.btnMoveFirst.PerformClick()
+        ClickNewRow(frm.OrdersDataGridView)
+        ClickNewRow(frm.Order_DetailsDataGridView)
+        Assert.Equal(4, frm.OrdersBindingSource.Count)
+        Assert.Equal(1, frm.Order_DetailsBindingSource.Count)
 
         frm.btnMoveNext.PerformClick()
         Assert.Equal({11074, 11066}, frm.OrdersBindingSource.List.Cast(Of Order_)().Select(Function(o) o.OrderID))
@@ -118,12 +142,8 @@ Public Class FormTests
     <Fact>
     Public Sub AddedRowsAreSubmittedAndDeletedAboveTheCutOff()
         ' As a user does: a click on the orders' new row, then on the new order's details' new row.
-        ' The application's message filters see a click first.
-        For Each grid As DataGridView In {frm.OrdersDataGridView, frm.Order_DetailsDataGridView}
-            Dim cell = grid.GetCellDisplayRectangle(0, grid.NewRowIndex, False)
-            Application.FilterMessage(Message.Create(grid.Handle, &H201, IntPtr.Zero, New IntPtr((cell.Top + 5) << 16 Or (cell.Left + 5))))
-            Settle()
-        Next
+        ClickNewRow(frm.OrdersDataGridView)
+        ClickNewRow(frm.Order_DetailsDataGridView)
         Assert.Equal(3, frm.OrdersBindingSource.Count)
         Assert.Equal(1, frm.Order_DetailsBindingSource.Count)
         frm.btnSubmitChanges.PerformClick()
@@ -142,23 +162,28 @@ Public Class FormTests
 
     <Fact>
     Public Sub AnOrderRowIsDeletedWithItsDetailsOnlyWhenConfirmed()
-        ' As a user does: select an order row, press Delete (the key goes to the application's
-        ' message filters first) and answer the confirmation.
+        ' As a user does: select an order row, press Delete and answer the confirmation.
         Dim pressDelete = Sub(row As Integer)
                               frm.OrdersDataGridView.ClearSelection()
                               frm.OrdersDataGridView.Rows(row).Selected = True
-                              Application.FilterMessage(Message.Create(frm.OrdersDataGridView.Handle, &H100, New IntPtr(Keys.Delete), IntPtr.Zero))
-                              Settle()
+                              Send(frm.OrdersDataGridView, &H100, Keys.Delete, 0)
                           End Sub
         answer = "Yes"
         pressDelete(1)
         Assert.Equal({"Preparing to Delete OrderID 11070"}, answered)
         Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM Orders WHERE OrderID = 11070")))
         Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM `Order Details` WHERE OrderID = 11070")))
+        ' On the customer's last order row; No keeps the order in the database (the form's handler
+        ' lets the grid drop the row).
         answer = "No"
         pressDelete(0)
         Assert.Equal(2, answered.Count)
         Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM `Order Details` WHERE OrderID = 11069")))
+        Assert.Equal(0, frm.OrdersBindingSource.Count)
+        Assert.Equal(0, frm.Order_DetailsBindingSource.Count)
+        frm.btnMoveNext.PerformClick()
+        Assert.Equal(3, frm.OrdersBindingSource.Count)
+        Assert.Equal({17, 41}, frm.Order_DetailsBindingSource.List.Cast(Of Order_Detail)().Select(Function(d) d.ProductID))
     End Sub
 
     <Fact>
