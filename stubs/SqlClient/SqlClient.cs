@@ -1,6 +1,6 @@
 // Stand-in for System.Data.SqlClient as DynCube calls it: no SQL Server runs here, so these
-// classes hand on to MySqlConnector and the local MariaDB. Each session uses sql_mode 'MSSQL',
-// which reads [bracket] names. The file is compiled into DynCube as source (see DynCube.csproj).
+// classes hand on to MySqlConnector and the local MariaDB. Each session uses sql_mode
+// 'MSSQL,STRICT_ALL_TABLES', which reads [bracket] names and refuses a value a column cannot hold. The file is compiled into DynCube as source (see DynCube.csproj).
 using System.Data;
 using MySqlConnector;
 
@@ -18,7 +18,7 @@ namespace System.Data.SqlClient
         public void Open()
         {
             Connection.Open();
-            using (MySqlCommand mode = new MySqlCommand("SET sql_mode = 'MSSQL'", Connection))
+            using (MySqlCommand mode = new MySqlCommand("SET sql_mode = 'MSSQL,STRICT_ALL_TABLES'", Connection))
                 mode.ExecuteNonQuery();
         }
 

@@ -150,7 +150,7 @@ Namespace Microsoft.Synchronization.Data
         End Function
     End Class
 
-    ' One MariaDB connection, in sql_mode 'MSSQL'.
+    ' One MariaDB connection, in sql_mode 'MSSQL,STRICT_ALL_TABLES'.
     Friend NotInheritable Class Session
         Implements IDisposable
 
@@ -160,7 +160,7 @@ Namespace Microsoft.Synchronization.Data
             Dim builder As New MySqlConnectionStringBuilder(connectionString) With {.AllowUserVariables = True}
             conn = New MySqlConnection(builder.ConnectionString)
             conn.Open()
-            Execute("SET sql_mode = 'MSSQL'", Nothing)
+            Execute("SET sql_mode = 'MSSQL,STRICT_ALL_TABLES'", Nothing)
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose

@@ -81,6 +81,18 @@ Public Class ClientDataContextTests
     End Sub
 
     <Fact>
+    Public Sub AValueTheColumnCannotHoldFailsTheSubmitAndNothingIsWritten()
+        db.Customers.Single(Function(c) c.CustomerID = "BONAP").City = "Lyon"
+        Dim longKey As New Customer With {.CustomerID = "LONGKEY", .CompanyName = "Long Key"}
+        db.Customers.Add(longKey)
+        Dim ex = Assert.Throws(Of MySqlConnector.MySqlException)(Sub() db.SubmitChanges())
+        Assert.Contains("too long", ex.Message)
+        Dim check As New ClientDataContext(Client)
+        Assert.Empty(check.Customers.Where(Function(c) c.CustomerID.StartsWith("LONGK")))
+        Assert.Equal("Marseille", check.Customers.Single(Function(c) c.CustomerID = "BONAP").City)
+    End Sub
+
+    <Fact>
     Public Sub TheAttachActionSetsTheReferenceAndSoTheForeignKey()
         Dim bonap As Customer = db.Customers.Single(Function(c) c.CustomerID = "BONAP")
         Dim order As Order_ = db.Orders.Single(Function(o) o.OrderID = 11061)
