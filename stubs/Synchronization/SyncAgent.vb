@@ -9,6 +9,7 @@
 '   2. uploads the client's inserts and updates (referenced tables first) and deletes (last),
 '      with @sync_force_write = 0 and the last received anchor; no row hit is a conflict, where
 '      the server's row, read back with SelectConflictUpdatedRowsCommand, settles the client's;
+'      a change the server refuses counts as failed and is skipped;
 '   3. takes the new anchor, and downloads the server's deletes, inserts and updates between the
 '      last and the new anchor into the client, then keeps the new anchor there.
 Imports System.Text.RegularExpressions
@@ -83,7 +84,8 @@ Namespace Microsoft.Synchronization.Data
         End Function
 
         ' One client change through an adapter command. A duplicate key on insert counts as no
-        ' row hit.
+        ' row hit. A change the server refuses otherwise fails and is skipped, as when nothing
+        ' handles ApplyChangeFailed.
         Private Shared Sub Upload(ByVal cli As Session, ByVal srv As Session, ByVal adapter As SyncAdapter, ByVal cmd As IDbCommand,
                                   ByVal row As Dictionary(Of String, Object), ByVal lastAnchor As Object, ByVal stats As SyncStatistics)
             Dim hit As Integer
@@ -91,6 +93,9 @@ Namespace Microsoft.Synchronization.Data
                 hit = srv.Execute(cmd, row, lastAnchor)
             Catch ex As MySqlException When ex.ErrorCode = MySqlErrorCode.DuplicateKeyEntry
                 hit = 0
+            Catch ex As MySqlException
+                stats.UploadChangesFailed += 1
+                Return
             End Try
             If hit > 0 Then
                 stats.TotalChangesUploaded += 1

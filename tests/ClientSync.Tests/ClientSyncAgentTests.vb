@@ -124,4 +124,23 @@ Public Class ClientSyncAgentTests
         Assert.Equal(0, Count(Server, "Orders", "OrderID = 11062"))
     End Sub
 
+    <Fact>
+    Public Sub AChangeTheServerRefusesIsCountedAndTheOthersGoOn()
+        Dim agent As LINQ2SQL.ClientSyncAgent = NewAgent()
+        agent.Synchronize()
+        Sql(Client, "INSERT INTO Orders (OrderID, CustomerID, EmployeeID) VALUES (20002, 'ALFKI', 99)")
+        Sql(Client, "INSERT INTO Orders (OrderID, CustomerID, EmployeeID) VALUES (20003, 'ALFKI', 1)")
+        Sql(Client, "UPDATE Customers SET ContactTitle = 'Manager' WHERE CustomerID = 'BONAP'")
+        Sql(Server, "UPDATE Customers SET Phone = 'server' WHERE CustomerID = 'LONDO'")
+
+        Dim stats = agent.Synchronize()
+        Assert.Equal(1, stats.UploadChangesFailed)
+        Assert.Equal(2, stats.TotalChangesUploaded)
+        Assert.Equal(0, Count(Server, "Orders", "OrderID = 20002"))
+        Assert.Equal(1, Count(Server, "Orders", "OrderID = 20003"))
+        Assert.Equal("Manager", Sql(Server, "SELECT ContactTitle FROM Customers WHERE CustomerID = 'BONAP'"))
+        Assert.Equal("server", Sql(Client, "SELECT Phone FROM Customers WHERE CustomerID = 'LONDO'"))
+        Assert.Equal(0, agent.Synchronize().UploadChangesFailed)
+    End Sub
+
 End Class
