@@ -297,7 +297,12 @@ Namespace System.Data.Linq
                 Function(x) x.Name.StartsWith(verb) AndAlso x.ReturnType Is GetType(Void) AndAlso
                             x.GetParameters().Select(Function(p) p.ParameterType).SequenceEqual(args.Select(Function(a) meta.Type)))
             If m Is Nothing Then Return False
-            m.Invoke(Me, args)
+            Try
+                m.Invoke(Me, args)
+            Catch ex As TargetInvocationException
+                ' The method's own exception reaches the caller, as generated SQL's errors do.
+                Global.System.Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+            End Try
             Return True
         End Function
 
@@ -373,7 +378,7 @@ Namespace System.Data.Linq
         Private Shared Function CheckOriginal(ByVal meta As MetaTable, ByVal t As Tracking, ByVal values As List(Of Object)) As String
             Dim cols As List(Of MetaColumn) = meta.Columns.Where(Function(c) c.Attr.IsPrimaryKey OrElse c.IsVersion).ToList()
             Dim sql As String = Where(cols, values.Count)
-            values.AddRange(cols.Select(Function(c) t.Original(meta.Columns.IndexOf(c))))
+            values.AddRange(cols.Select(Function(c) c.ToDatabase(t.Original(meta.Columns.IndexOf(c)))))
             Return sql
         End Function
 

@@ -121,6 +121,30 @@ Public Class NwindLINQTests
         Assert.Equal("(503) 555-0101", Fresh().Shippers.Single(Function(s) s.ShipperID = 1).Phone)
     End Sub
 
+    <Fact>
+    Public Sub ARowVersionInAStringPropertyConflictsOnlyWhenTheRowChangedElsewhere()
+        Dim seafood As Category = db.Categories.Single(Function(c) c.CategoryID = 8)
+        seafood.Description = "Fish and shellfish"
+        db.SubmitChanges()
+        Assert.Equal("Fish and shellfish", Fresh().Categories.Single(Function(c) c.CategoryID = 8).Description)
+
+        Dim other As NwindLINQDataContext = Fresh()
+        other.Categories.Single(Function(c) c.CategoryID = 8).CategoryName = "Fish"
+        other.SubmitChanges()
+        seafood.Description = "Seaweed"
+        Assert.Throws(Of ChangeConflictException)(Sub() db.SubmitChanges())
+    End Sub
+
+    <Fact>
+    Public Sub ACustomWriteTheDatabaseRefusesFailsWithTheDatabasesError()
+        Dim added As New Order_ With {.CustomerID = "LYONM", .EmployeeID = 6, .OrderDate = #5/7/1998#, .ShipVia = 1}
+        added.Order_Details.Add(New Order_Detail With {.ProductID = 999, .UnitPrice = 1D, .Quantity = 1})
+        db.Orders.Add(added)
+        Dim ex = Assert.Throws(Of MySqlConnector.MySqlException)(Sub() db.SubmitChanges())
+        Assert.Contains("foreign key", ex.Message)
+        Assert.Empty(Fresh().Orders.Where(Function(o) o.CustomerID = "LYONM" AndAlso o.OrderDate = #5/7/1998#))
+    End Sub
+
     <Theory>
     <InlineData(RefreshMode.KeepCurrentValues, "Jonas Becker", "Berlin", "030-5550999")>
     <InlineData(RefreshMode.KeepChanges, "Jonas Becker", "Potsdam", "030-5550999")>
