@@ -1,10 +1,11 @@
 ' Stand-in for the pre-release System.Data.Linq (LINQ to SQL) DataContext and Table(Of T), which
 ' no registry serves (Mono's own System.Data.Linq has another API and speaks only T-SQL to a SQL
 ' Server). It works on the local MariaDB through MySqlConnector, each session in sql_mode
-' 'MSSQL,STRICT_ALL_TABLES' (a value the column cannot hold is refused). Rows map to entities by the mapping attributes, one object per primary key in a
-' context; associations load on first use; the query operators run over the rows that a Table
-' reads; SubmitChanges sends parameterized INSERT, UPDATE and DELETE in one transaction and reads
-' back the columns the database generates. Every statement sent is written to Log.
+' 'MSSQL,STRICT_ALL_TABLES' (a value the column cannot hold is refused). Rows map to entities
+' by the mapping attributes, one object per primary key in a context; associations load on
+' first use; the query operators run over the rows that a Table reads; SubmitChanges sends
+' parameterized INSERT, UPDATE and DELETE in one transaction and reads back the columns the
+' database generates. Every statement sent is written to Log.
 Namespace System.Data.Linq
 
     Friend Enum EntityState

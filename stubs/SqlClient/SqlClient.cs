@@ -1,6 +1,7 @@
 // Stand-in for System.Data.SqlClient as DynCube calls it: no SQL Server runs here, so these
 // classes hand on to MySqlConnector and the local MariaDB. Each session uses sql_mode
-// 'MSSQL,STRICT_ALL_TABLES', which reads [bracket] names and refuses a value a column cannot hold. The file is compiled into DynCube as source (see DynCube.csproj).
+// 'MSSQL,STRICT_ALL_TABLES', which reads [bracket] names and refuses a value a column cannot
+// hold. The file is compiled into DynCube as source (see DynCube.csproj).
 using System.Data;
 using MySqlConnector;
 
