@@ -329,10 +329,11 @@ Namespace System.Data.Linq
         Private Sub Insert(ByVal meta As MetaTable, ByVal entity As Object)
             SyncForeignKeys(meta, entity)
             If Not Custom("Insert", meta, entity) Then InsertRow(meta, entity)
-            ' A single integer key that is still 0 was numbered by the database: it is read back.
+            ' A single integer key that the database generates, or that is still 0, was numbered by the database:
+            ' it is read back, also after a submit that was rolled back.
             Dim keys As List(Of MetaColumn) = meta.Keys
             If keys.Count = 1 AndAlso {GetType(Integer), GetType(Long), GetType(Short)}.Contains(keys(0).ValueType) AndAlso
-               Convert.ToInt64(If(keys(0).GetValue(entity), 0)) = 0 Then
+               (keys(0).Attr.IsDBGenerated OrElse Convert.ToInt64(If(keys(0).GetValue(entity), 0)) = 0) Then
                 keys(0).SetValue(entity, Rows("SELECT LAST_INSERT_ID()", New Object() {})(0)(0))
             End If
             Refresh(meta, entity)

@@ -122,6 +122,23 @@ Public Class NwindLINQTests
     End Sub
 
     <Fact>
+    Public Sub ASubmitAfterAConflictSavesANewOrderAndItsDetailUnderTheOrdersNewNumber()
+        Dim mine As Customer = ChangedElsewhere()
+        Dim added As New Order_ With {.EmployeeID = 1, .OrderDate = #6/1/1998#, .ShipVia = 2}
+        added.Order_Details.Add(New Order_Detail With {.ProductID = 7, .UnitPrice = 30D, .Quantity = 2})
+        mine.Orders.Add(added)
+        Assert.Throws(Of ChangeConflictException)(Sub() db.SubmitChanges(ConflictMode.ContinueOnConflict))
+        For Each m As MemberChangeConflict In db.ChangeConflicts.Single().MemberConflicts
+            m.Resolve(RefreshMode.KeepChanges)
+        Next
+        db.SubmitChanges(ConflictMode.FailOnFirstConflict)
+        Dim saved As Order_ = Fresh().Orders.Single(Function(o) o.OrderID = added.OrderID)
+        Assert.Equal("BERLI", saved.CustomerID)
+        Assert.Equal(7, saved.Order_Details.Single().ProductID)
+        Assert.Equal("Jonas Becker", Fresh().Customers.Single(Function(c) c.CustomerID = "BERLI").ContactName)
+    End Sub
+
+    <Fact>
     Public Sub ARowVersionInAStringPropertyConflictsOnlyWhenTheRowChangedElsewhere()
         Dim seafood As Category = db.Categories.Single(Function(c) c.CategoryID = 8)
         seafood.Description = "Fish and shellfish"
