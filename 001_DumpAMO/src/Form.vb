@@ -121,7 +121,8 @@ Public Class Form
         ' Both sides are upper-cased, so the match ignores case. Empty text matches every node.
         Dim sUCText As String = tstFind.TextBox.Text.ToUpper
 
-        RecursiveFind(tv.Nodes(0), sUCText, l)
+        ' With no database loaded the tree is empty, and the result lists nothing.
+        If tv.Nodes.Count > 0 Then RecursiveFind(tv.Nodes(0), sUCText, l)
 
         Dim fr As New FindResult
         AddHandler fr.ChangedSelection, AddressOf ChangedFind
@@ -158,7 +159,8 @@ Public Class Form
                 System.Windows.Forms.Application.UseWaitCursor = True
 
                 Dim sDB As String = tscDB.Text
-                Dim db As Microsoft.AnalysisServices.Database = srv.Databases(sDB)
+                ' The list holds the databases' names, and the indexer looks up by ID.
+                Dim db As Microsoft.AnalysisServices.Database = srv.Databases.GetByName(sDB)
                 ' Clearing first keeps this database's root at Nodes(0), where the search starts.
                 tv.Nodes.Clear()
                 Dim tn As TreeNode = tv.Nodes.Add(sDB)

@@ -22,24 +22,30 @@ namespace Microsoft.AnalysisServices
 
     public class NamedCollection<T> : Collection<T> where T : NamedComponent
     {
-        public T this[string key]
+        // The indexer looks up by ID, GetByName by name.
+        public T this[string id]
         {
             get
             {
-                T found = Find(key);
+                T found = Find(id);
                 if (found == null)
-                    throw new ArgumentException("The collection holds no object with the ID or name '" + key + "'.");
+                    throw new ArgumentException("The collection holds no object with the ID '" + id + "'.");
                 return found;
             }
         }
 
-        public T Find(string key)
+        public T Find(string id)
         {
             foreach (T item in this)
-                if (item.ID == key) return item;
-            foreach (T item in this)
-                if (item.Name == key) return item;
+                if (item.ID == id) return item;
             return null;
+        }
+
+        public T GetByName(string name)
+        {
+            foreach (T item in this)
+                if (item.Name == name) return item;
+            throw new ArgumentException("The collection holds no object named '" + name + "'.");
         }
 
         public bool ContainsName(string name)

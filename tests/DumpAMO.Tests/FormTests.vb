@@ -32,17 +32,37 @@ Public Class FormTests
         Return {n}.Concat(n.Nodes.Cast(Of TreeNode).SelectMany(Function(c) AllNodes(c)))
     End Function
 
+    ' Runs the action while a timer closes every other form that opens, and returns their types.
+    Private Function ClosingOthers(ByVal action As Action) As List(Of String)
+        Dim shown As New List(Of String)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As System.Windows.Forms.Form In Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToList()
+                                   If f IsNot frm Then
+                                       shown.Add(f.GetType().Name)
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        action()
+        t.Stop()
+        Return shown
+    End Function
+
     <Fact>
     Public Sub ListsDatabasesDumpsFindsAndJumps()
+        ' The second database has a name that differs from its ID.
+        File.WriteAllText(store, File.ReadAllText(store).Replace("<Name>FinanceOLAP</Name>", "<Name>Finance</Name>"))
         frm.Show()
         Application.DoEvents()
-        Assert.Equal({"NorthwindOLAP", "FinanceOLAP"}, frm.tscDB.Items.Cast(Of String)())
+        Assert.Equal({"NorthwindOLAP", "Finance"}, frm.tscDB.Items.Cast(Of String)())
         Assert.Equal("NorthwindOLAP", frm.tv.Nodes(0).Text)
         Assert.Contains(AllNodes(frm.tv.Nodes(0)), Function(n) n.Text = "Name = Fact Sales")
 
-        frm.tscDB.SelectedIndex = 1
+        Assert.Empty(ClosingOthers(Sub() frm.tscDB.SelectedIndex = 1))
         Assert.Equal(1, frm.tv.Nodes.Count)
-        Assert.Equal("FinanceOLAP", frm.tv.Nodes(0).Text)
+        Assert.Equal("Finance", frm.tv.Nodes(0).Text)
 
         frm.tstFind.Text = "vARIANCE"
         frm.tsbFind.PerformClick()
@@ -68,23 +88,13 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub UnreadableStoreShowsItsErrorInAMessageBox()
+    Public Sub AnUnreadableStoreShowsItsErrorAndFindListsNothing()
         File.WriteAllText(store, "not a store")
-        Dim shown As New List(Of String)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each f As System.Windows.Forms.Form In Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToList()
-                                   If f IsNot frm Then
-                                       shown.Add(f.GetType().Name)
-                                       f.Close()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        frm.Show()
-        t.Stop()
-        Assert.Contains("MessageBoxForm", shown)
+        Assert.Contains("MessageBoxForm", ClosingOthers(AddressOf frm.Show))
         Assert.Empty(frm.tscDB.Items)
+        ' Find on the empty tree lists nothing.
+        frm.tsbFind.PerformClick()
+        Assert.Empty(DirectCast(Application.OpenForms.OfType(Of DumpAMO.FindResult).Single().lbResults.DataSource, List(Of DumpAMO.FoundItem)))
     End Sub
 
     <Fact>
