@@ -38,7 +38,7 @@ namespace DynCube
                     bFound = false;
                     foreach (Measure msr in c.AllMeasures)
                     {
-                        if (msr.Name == cdef.Name)
+                        if (String.Compare(msr.Name, cdef.Name, true) == 0)
                         {
                             bFound = true;
                             break;
@@ -62,15 +62,15 @@ namespace DynCube
                         m.DataType = MeasureDataType.Currency;
 
                         // Aggregation is matched by substring in this order, so "distinctcount"
-                        // contains "count" and becomes Count, never DistinctCount.
+                        // is found as "distinct" before "count".
                         if (String.IsNullOrEmpty(cdef.AggregationType))
                             m.AggregateFunction = AggregationFunction.Sum;
                         else if (cdef.AggregationType.ToLower().IndexOf("sum") >= 0)
                             m.AggregateFunction = AggregationFunction.Sum;
-                        else if (cdef.AggregationType.ToLower().IndexOf("count") >= 0)
-                            m.AggregateFunction = AggregationFunction.Count;
                         else if(cdef.AggregationType.ToLower().IndexOf("distinct") >= 0)
                             m.AggregateFunction = AggregationFunction.DistinctCount;
+                        else if (cdef.AggregationType.ToLower().IndexOf("count") >= 0)
+                            m.AggregateFunction = AggregationFunction.Count;
                         else
                             throw new InvalidOperationException("Unknown aggregation type passed to CUBE tag.");
 
@@ -232,8 +232,14 @@ namespace DynCube
                             dt.Columns.Add(cdef.SourceColumn, dcDimTbl.DataType);
                         DataColumn dcFact = dt.Columns[cdef.SourceColumn];
 
-                        // finally create the relation
-                        ds.Relations.Add(dcDimTbl, dcFact);
+                        // finally create the relation, unless the view holds it already (a
+                        // dimension removed earlier leaves its relation in place)
+                        bool bRelFound = false;
+                        foreach (DataRelation dr in dcFact.Table.ParentRelations)
+                            if (dr.ParentColumns[0] == dcDimTbl && dr.ChildColumns[0] == dcFact)
+                                bRelFound = true;
+                        if (!bRelFound)
+                            ds.Relations.Add(dcDimTbl, dcFact);
 
                         // add a new dimension from core dimensions list...
                         CubeDimension cd = new CubeDimension(cdef.DimensionName, cdef.Name, cdef.Name);
@@ -247,8 +253,10 @@ namespace DynCube
                             // add the dimension to the "primary" measure group, which is the first one
                             d = c.MeasureGroups[0].Dimensions.Add(cdef.Name);
 
-                        // setup key attribute
-                        MeasureGroupAttribute mga = d.Attributes.Add(cdef.DimensionName);
+                        // setup key attribute, bound to the fact table's column
+                        DimensionAttribute ka = db.Dimensions[cdef.DimensionName].KeyAttribute;
+                        MeasureGroupAttribute mga = d.Attributes.Add(ka.ID);
+                        mga.KeyColumns.Add(new DataItem(dt.TableName, cdef.SourceColumn, ka.KeyColumns[0].DataType));
                         // Granularity is set on the key attribute so the measure group joins the
                         // dimension at key level.
                         mga.Type = MeasureGroupAttributeType.Granularity;
@@ -311,12 +319,14 @@ namespace DynCube
                 // Any failure rolls back every structural change for this cube before the
                 // exception goes up to the caller.
                 oServer.RollbackTransaction();
+                oServer.Disconnect();
                 throw;
             }
 
             // Processing runs only after a successful commit, so a rollback leaves the cube
             // unprocessed.
             c.Process(ProcessType.ProcessFull);
+            oServer.Disconnect();
         }
 
         /// <summary>

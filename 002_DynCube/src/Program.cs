@@ -80,6 +80,10 @@ namespace DynCube
             {
                 ExceptionMessage(e);
             }
+
+            // A failure in the main flow or in a worker ends the run with exit code 1.
+            if (mbHadEx)
+                Environment.ExitCode = 1;
         }
 
         private static void AboutToExecuteMessage(string sSQL)

@@ -212,6 +212,7 @@ namespace Microsoft.AnalysisServices
     {
         public string AttributeID { get; set; }
         public MeasureGroupAttributeType Type { get; set; }
+        public DataItemCollection KeyColumns { get; } = new DataItemCollection();
     }
 
     public class MdxScript : NamedComponent

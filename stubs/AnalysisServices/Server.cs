@@ -1,8 +1,9 @@
 // Stand-in for the Microsoft.AnalysisServices (AMO) client library: no Analysis Services server
 // runs here. The server's databases live in an XML store file named by the appSettings key
 // "AnalysisServicesStore" (a relative path is taken from the program's folder). Connect loads the
-// store; a major object's Update, and CommitTransaction, write the objects they carry into the
-// store; RollbackTransaction drops pending changes; Process records the processing.
+// store and Disconnect lets it go; a major object's Update, and CommitTransaction, write the
+// objects they carry into the store; RollbackTransaction drops pending changes; Process records
+// the processing.
 using System;
 using System.Collections.Generic;
 using System.Configuration;
@@ -38,6 +39,14 @@ namespace Microsoft.AnalysisServices
             databases = Load().Databases;
             foreach (Database db in databases)
                 db.Attach(this);
+        }
+
+        // Ends the session: the loaded databases and any pending changes are let go.
+        public void Disconnect()
+        {
+            pending.Clear();
+            inTransaction = false;
+            databases = null;
         }
 
         public void BeginTransaction()

@@ -208,15 +208,15 @@ public class DynCubeTests : IDisposable
     }
 
     [Fact]
-    public void AggregationIsMatchedSumThenCountThenDistinct()
+    public void AggregationIsMatchedSumThenDistinctThenCount()
     {
         Server s = Connect();
         Cube sales = SalesCube(s);
         CubeDefinitionCollection info = Parse("<!CUBE(measure|Sales1997|FactSales)/><!CUBE(measure|A|FactSales|||distinctcount)/>" +
-            "<!CUBE(measure|B|FactSales|||distinct)/><!CUBE(measure|C|FactSales)/>");
+            "<!CUBE(measure|B|FactSales|||count)/><!CUBE(measure|C|FactSales)/>");
         CubeFunctions.HandleMeasures(s.Databases["NorthwindOLAP"], sales, info);
-        Assert.Equal(AggregationFunction.Count, sales.AllMeasures["A"].AggregateFunction);
-        Assert.Equal(AggregationFunction.DistinctCount, sales.AllMeasures["B"].AggregateFunction);
+        Assert.Equal(AggregationFunction.DistinctCount, sales.AllMeasures["A"].AggregateFunction);
+        Assert.Equal(AggregationFunction.Count, sales.AllMeasures["B"].AggregateFunction);
         Assert.Equal(AggregationFunction.Sum, sales.AllMeasures["C"].AggregateFunction);
         Assert.Throws<InvalidOperationException>(() =>
             CubeFunctions.HandleMeasures(s.Databases["NorthwindOLAP"], sales, Parse("<!CUBE(measure|D|FactSales|||avg)/>")));
@@ -237,7 +237,8 @@ public class DynCubeTests : IDisposable
         Database db = s.Databases["NorthwindOLAP"];
         Cube sales = SalesCube(s);
         CubeDefinitionCollection same = Parse("<!CUBE(dimension|Customer|x|FactSales|Customers)/><!CUBE(dimension|Promotion|x|FactSales|Promotions)/>" +
-            "<!CUBE(custom measure|Sales1997)/><!CUBE(custom measure|Discount)/><!CUBE(custom measure|Order Lines)/><!CUBE(calcmember|Net Sales|1)/>");
+            "<!CUBE(custom measure|Sales1997)/><!CUBE(custom measure|Discount)/><!CUBE(custom measure|Order Lines)/><!CUBE(calcmember|Net Sales|1)/>" +
+            "<!CUBE(measure|sales1997|FactSales)/>");
         DateTime written = File.GetLastWriteTimeUtc(Store);
         System.Threading.Thread.Sleep(20);
         CubeFunctions.HandleDimensions(db, sales, same);
@@ -254,8 +255,15 @@ public class DynCubeTests : IDisposable
         Cube saved = SalesCube(Connect());
         Assert.Equal(new[] { "Employee" }, Names(saved.Dimensions));
         Assert.Equal("Employees", saved.Dimensions[0].DimensionID);
+        MeasureGroupAttribute key = saved.MeasureGroups["Fact Sales"].Dimensions.Single(d => d.CubeDimensionID == "Employee").Attributes[0];
+        ColumnBinding bound = (ColumnBinding)key.KeyColumns.Single().Source;
+        Assert.Equal(new[] { "Employees", "FactSales", "EmployeeID" }, new[] { key.AttributeID, bound.TableID, bound.ColumnID });
         Assert.Equal(new[] { "Net", "Sales1997" }, Names(saved.AllMeasures));
         Assert.Equal("CALCULATE;\n\nCREATE MEMBER CURRENTCUBE.[MEASURES].[Twice] AS [Measures].[Net] * 2, VISIBLE = 1;", saved.MdxScripts[0].Commands[0].Text);
         Assert.True(saved.DataSourceView.Schema.Tables["FactSales"].Columns.Contains("Net"));
+
+        // The removed Customer dimension comes back; its relation is still in the view.
+        CubeFunctions.HandleDimensions(db, sales, Parse("<!CUBE(dimension|Employee|EmployeeID|FactSales|Employees)/><!CUBE(dimension|Customer|CustomerID|FactSales|Customers)/>"));
+        Assert.Equal(new[] { "Customer", "Employee" }, Names(SalesCube(Connect()).Dimensions));
     }
 }
