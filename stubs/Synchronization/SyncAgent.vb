@@ -2,7 +2,7 @@
 ' synchronizes the client database with the server through the server provider's adapters, on
 ' MariaDB through MySqlConnector. The adapters' SQL is run as given, adapted only where MariaDB
 ' cannot read it (database and dbo name parts, SET @sync_rowcount = @@rowcount, SELECT @p = ...,
-' GETUTCDATE()). One Synchronize:
+' GETUTCDATE()); @sync_rowcount, where a command has it, gives the rows hit. One Synchronize:
 '   1. prepares each client table: creates a missing one from the server's definition, and adds
 '      the client's change tracking (a state column, a tombstone table and triggers) and anchor;
 '      with UploadExistingOrCreateNewTable an existing table's rows go up as inserts once;
@@ -234,10 +234,17 @@ Namespace Microsoft.Synchronization.Data
             Return cmd
         End Function
 
+        ' The rows hit. Where the command has @sync_rowcount, that is its value after the statement:
+        ' as with SqlClient, only an output parameter gets the statement's row count back.
         Public Function Execute(ByVal source As IDbCommand, ByVal row As IDictionary(Of String, Object), ByVal lastAnchor As Object) As Integer
+            Dim hit As Integer
             Using cmd As MySqlCommand = Bind(source, row, lastAnchor, Nothing)
-                Return cmd.ExecuteNonQuery()
+                hit = cmd.ExecuteNonQuery()
             End Using
+            If Not source.Parameters.Contains("@sync_rowcount") Then Return hit
+            Dim count As IDataParameter = DirectCast(source.Parameters("@sync_rowcount"), IDataParameter)
+            If count.Direction <> ParameterDirection.Input Then count.Value = hit
+            Return If(TypeOf count.Value Is Integer, CInt(count.Value), 0)
         End Function
 
         Public Function Run(ByVal source As IDbCommand, ByVal row As IDictionary(Of String, Object), ByVal lastAnchor As Object, ByVal newAnchor As Object) As List(Of Dictionary(Of String, Object))

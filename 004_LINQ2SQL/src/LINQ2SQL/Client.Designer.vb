@@ -31,6 +31,7 @@ Public Class Order_DetailsSyncAdapter
         Me.InsertCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@LastEditDate", Global.System.Data.SqlDbType.DateTime))
         Me.InsertCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@CreationDate", Global.System.Data.SqlDbType.DateTime))
         Me.InsertCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_rowcount", Global.System.Data.SqlDbType.Int))
+        Me.InsertCommand.Parameters("@sync_rowcount").Direction = Global.System.Data.ParameterDirection.Output
         Me.DeleteCommand = New Global.System.Data.SqlClient.SqlCommand()
         Me.DeleteCommand.CommandText = "DELETE FROM Northwind.dbo.Order_Details WHERE ([OrderID] = @OrderID AND [ProductI" & _
             "D] = @ProductID) AND (@sync_force_write = 1 OR (LastEditDate <= @sync_last_recei" & _
@@ -41,6 +42,7 @@ Public Class Order_DetailsSyncAdapter
         Me.DeleteCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_force_write", Global.System.Data.SqlDbType.Bit))
         Me.DeleteCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_last_received_anchor", Global.System.Data.SqlDbType.DateTime))
         Me.DeleteCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_rowcount", Global.System.Data.SqlDbType.Int))
+        Me.DeleteCommand.Parameters("@sync_rowcount").Direction = Global.System.Data.ParameterDirection.Output
         Me.UpdateCommand = New Global.System.Data.SqlClient.SqlCommand()
         Me.UpdateCommand.CommandText = "UPDATE Northwind.dbo.Order_Details SET [UnitPrice] = @UnitPrice, [Quantity] = @Qua" & _
             "ntity, [Discount] = @Discount, [LastEditDate] = @LastEditDate WHERE ([OrderID] = " & _
@@ -56,6 +58,7 @@ Public Class Order_DetailsSyncAdapter
         Me.UpdateCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_force_write", Global.System.Data.SqlDbType.Bit))
         Me.UpdateCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_last_received_anchor", Global.System.Data.SqlDbType.DateTime))
         Me.UpdateCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_rowcount", Global.System.Data.SqlDbType.Int))
+        Me.UpdateCommand.Parameters("@sync_rowcount").Direction = Global.System.Data.ParameterDirection.Output
         Me.SelectConflictDeletedRowsCommand = New Global.System.Data.SqlClient.SqlCommand()
         Me.SelectConflictDeletedRowsCommand.CommandText = "SELECT [OrderID], [ProductID], [DeletionDate] FROM Order_Details_Deleted WHERE ([O" & _
             "rderID] = @OrderID AND [ProductID] = @ProductID)"

@@ -39,6 +39,7 @@ Inherits Global.Microsoft.Synchronization.Data.Server.SyncAdapter
         Me.InsertCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@LastEditDate", Global.System.Data.SqlDbType.DateTime))
         Me.InsertCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@CreationDate", Global.System.Data.SqlDbType.DateTime))
         Me.InsertCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_rowcount", Global.System.Data.SqlDbType.Int))
+        Me.InsertCommand.Parameters("@sync_rowcount").Direction = Global.System.Data.ParameterDirection.Output
         Me.DeleteCommand = New Global.System.Data.SqlClient.SqlCommand
         Me.DeleteCommand.CommandText = "DELETE FROM Northwind.dbo.Orders WHERE ([OrderID] = @OrderID) AND (@sync_force_w" & _
             "rite = 1 OR (LastEditDate <= @sync_last_received_anchor)) SET @sync_rowcount = @" & _
@@ -48,6 +49,7 @@ Inherits Global.Microsoft.Synchronization.Data.Server.SyncAdapter
         Me.DeleteCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_force_write", Global.System.Data.SqlDbType.Bit))
         Me.DeleteCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_last_received_anchor", Global.System.Data.SqlDbType.DateTime))
         Me.DeleteCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_rowcount", Global.System.Data.SqlDbType.Int))
+        Me.DeleteCommand.Parameters("@sync_rowcount").Direction = Global.System.Data.ParameterDirection.Output
         Me.UpdateCommand = New Global.System.Data.SqlClient.SqlCommand
         Me.UpdateCommand.CommandText = "UPDATE Northwind.dbo.Orders SET [CustomerID] = @CustomerID, [EmployeeID] = @Empl" & _
             "oyeeID, [OrderDate] = @OrderDate, [RequiredDate] = @RequiredDate, [ShippedDate] " & _
@@ -75,6 +77,7 @@ Inherits Global.Microsoft.Synchronization.Data.Server.SyncAdapter
         Me.UpdateCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_force_write", Global.System.Data.SqlDbType.Bit))
         Me.UpdateCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_last_received_anchor", Global.System.Data.SqlDbType.DateTime))
         Me.UpdateCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_rowcount", Global.System.Data.SqlDbType.Int))
+        Me.UpdateCommand.Parameters("@sync_rowcount").Direction = Global.System.Data.ParameterDirection.Output
         Me.SelectConflictDeletedRowsCommand = New Global.System.Data.SqlClient.SqlCommand
         Me.SelectConflictDeletedRowsCommand.CommandText = "SELECT [OrderID], [DeletionDate] FROM Orders_Deleted WHERE ([OrderID] = @OrderID)"
         Me.SelectConflictDeletedRowsCommand.CommandType = Global.System.Data.CommandType.Text

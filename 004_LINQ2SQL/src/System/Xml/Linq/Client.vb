@@ -56,7 +56,8 @@ Namespace System.Xml.Linq
 
             Dim ns As XNamespace = name.Namespace
             For Each x As XElement In e.Elements()
-                For Each a As XAttribute In x.Attributes()
+                ' A copy is walked: removing an attribute would end the lazy enumeration.
+                For Each a As XAttribute In x.Attributes().ToList()
                     ' XNamespace instances are atomized, so reference comparison with Is matches
                     ' equal namespaces.
                     If a.Name.Namespace Is XNamespace.Xmlns Then
@@ -301,6 +302,7 @@ Inherits Global.Microsoft.Synchronization.Data.Server.SyncAdapter
         Me.InsertCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@LastEditDate", Global.System.Data.SqlDbType.DateTime))
         Me.InsertCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@CreationDate", Global.System.Data.SqlDbType.DateTime))
         Me.InsertCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_rowcount", Global.System.Data.SqlDbType.Int))
+        Me.InsertCommand.Parameters("@sync_rowcount").Direction = Global.System.Data.ParameterDirection.Output
         ' The same anchor guard as the update applies: a row edited on the server since the client
         ' last received changes is not deleted unless the write is forced.
         Me.DeleteCommand = New Global.System.Data.SqlClient.SqlCommand
@@ -312,6 +314,7 @@ Inherits Global.Microsoft.Synchronization.Data.Server.SyncAdapter
         Me.DeleteCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_force_write", Global.System.Data.SqlDbType.Bit))
         Me.DeleteCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_last_received_anchor", Global.System.Data.SqlDbType.DateTime))
         Me.DeleteCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_rowcount", Global.System.Data.SqlDbType.Int))
+        Me.DeleteCommand.Parameters("@sync_rowcount").Direction = Global.System.Data.ParameterDirection.Output
         ' A server row edited after the client's last received anchor is left unchanged unless
         ' @sync_force_write is 1. The resulting zero @sync_rowcount tells the sync framework the
         ' write did not apply.
@@ -342,6 +345,7 @@ Inherits Global.Microsoft.Synchronization.Data.Server.SyncAdapter
         Me.UpdateCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_force_write", Global.System.Data.SqlDbType.Bit))
         Me.UpdateCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_last_received_anchor", Global.System.Data.SqlDbType.DateTime))
         Me.UpdateCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@sync_rowcount", Global.System.Data.SqlDbType.Int))
+        Me.UpdateCommand.Parameters("@sync_rowcount").Direction = Global.System.Data.ParameterDirection.Output
         ' Deleted customers are looked up in Customers_Deleted, which this code reads but does not
         ' fill.
         Me.SelectConflictDeletedRowsCommand = New Global.System.Data.SqlClient.SqlCommand
