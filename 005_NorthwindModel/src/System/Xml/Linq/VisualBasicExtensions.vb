@@ -36,7 +36,8 @@ Namespace System.Xml.Linq
             For Each element As XElement In newElement.Elements
                 ' Only direct children are checked, so declarations on deeper descendants are
                 ' kept.
-                For Each attr As XAttribute In element.Attributes
+                ' A copy is walked: removing an attribute would end the lazy enumeration.
+                For Each attr As XAttribute In element.Attributes.ToList()
                     ' Only prefixed declarations (xmlns:p) live in the Xmlns namespace, so a
                     ' default xmlns="..." declaration is never removed here.
                     If attr.Name.Namespace Is XNamespace.Xmlns Then
