@@ -194,7 +194,7 @@ Public Class Category
 	
 	Private _Picture As System.Data.Linq.Link(Of Byte())
 	
-	Private _TimeStamp As String = Nothing
+	Private _TimeStamp As Byte() = Nothing
 	
 	Private _Products As EntitySet(Of Product)
 	
@@ -254,7 +254,7 @@ Public Class Category
 	End Property
 	
 	<Global.System.Data.Linq.ColumnAttribute(Storage:="_TimeStamp", Name:="TimeStamp", DBType:="rowversion NOT NULL", IsDBGenerated:=true, IsVersion:=true, CanBeNull:=false)>  _
-	Public ReadOnly Property TimeStamp() As String
+	Public ReadOnly Property TimeStamp() As Byte()
 		Get
 			Return Me._TimeStamp
 		End Get
@@ -477,7 +477,7 @@ Public Class Product
         End Set
     End Property
     
-    <Global.System.Data.Linq.ColumnAttribute(Storage:="_TimeStamp", Name:="TimeStamp", DBType:="rowversion NOT NULL", IsDBGenerated:=true, CanBeNull:=false)>  _
+    <Global.System.Data.Linq.ColumnAttribute(Storage:="_TimeStamp", Name:="TimeStamp", DBType:="rowversion NOT NULL", IsDBGenerated:=true, IsVersion:=true, CanBeNull:=false)>  _
     Public ReadOnly Property TimeStamp() As Byte()
         Get
             Return Me._TimeStamp

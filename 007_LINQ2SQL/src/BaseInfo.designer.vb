@@ -15,7 +15,7 @@ Public Class Category
 	
 	Private _Picture As System.Data.Linq.Link(Of Byte())
 	
-	Private _TimeStamp As String
+	Private _TimeStamp() As Byte
 	
 	Private _Products As System.Data.Linq.EntitySet(Of Product)
 	#End Region
@@ -82,7 +82,7 @@ Public Class Category
 	End Property
 	
 	<System.Data.Linq.ColumnAttribute(Storage:="_TimeStamp", Name:="TimeStamp", DBType:="rowversion NOT NULL", IsDBGenerated:=true, IsVersion:=true, CanBeNull:=false)>  _
-	Public ReadOnly Property TimeStamp() As String
+	Public ReadOnly Property TimeStamp() As Byte()
 		Get
 			Return Me._TimeStamp
 		End Get
@@ -317,7 +317,7 @@ Public Class Product
 		End Set
 	End Property
 	
-	<System.Data.Linq.ColumnAttribute(Storage:="_TimeStamp", Name:="TimeStamp", DBType:="rowversion NOT NULL", IsDBGenerated:=true, CanBeNull:=false)>  _
+	<System.Data.Linq.ColumnAttribute(Storage:="_TimeStamp", Name:="TimeStamp", DBType:="rowversion NOT NULL", IsDBGenerated:=true, IsVersion:=true, CanBeNull:=false)>  _
 	Public ReadOnly Property TimeStamp() As Byte()
 		Get
 			Return Me._TimeStamp

@@ -380,7 +380,7 @@ Namespace System.Data.Linq
         Private Shared Function CheckOriginal(ByVal meta As MetaTable, ByVal t As Tracking, ByVal values As List(Of Object)) As String
             Dim cols As List(Of MetaColumn) = meta.Columns.Where(Function(c) c.Attr.IsPrimaryKey OrElse c.IsVersion).ToList()
             Dim sql As String = Where(cols, values.Count)
-            values.AddRange(cols.Select(Function(c) c.ToDatabase(t.Original(meta.Columns.IndexOf(c)))))
+            values.AddRange(cols.Select(Function(c) t.Original(meta.Columns.IndexOf(c))))
             Return sql
         End Function
 

@@ -54,20 +54,11 @@ Namespace System.Data.Linq
             End Get
         End Property
 
-        ' A row version that an entity keeps in a String travels there one character a byte.
-        Private Shared ReadOnly OneCharAByte As Global.System.Text.Encoding = Global.System.Text.Encoding.GetEncoding(28591)
-
         ' A database value in the column's own type.
         Public Function Convert(ByVal value As Object) As Object
             If value Is DBNull.Value OrElse value Is Nothing Then Return Nothing
             If ValueType.IsInstanceOfType(value) Then Return value
-            If TypeOf value Is Byte() AndAlso ValueType Is GetType(String) Then Return OneCharAByte.GetString(DirectCast(value, Byte()))
             Return If(ValueType Is GetType(String), value.ToString(), System.Convert.ChangeType(value, ValueType))
-        End Function
-
-        ' An entity's value as the column compares it.
-        Public Function ToDatabase(ByVal value As Object) As Object
-            Return If(IsVersion AndAlso TypeOf value Is String, OneCharAByte.GetBytes(CStr(value)), value)
         End Function
 
         Public Sub SetValue(ByVal entity As Object, ByVal value As Object)

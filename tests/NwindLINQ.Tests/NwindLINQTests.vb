@@ -139,7 +139,7 @@ Public Class NwindLINQTests
     End Sub
 
     <Fact>
-    Public Sub ARowVersionInAStringPropertyConflictsOnlyWhenTheRowChangedElsewhere()
+    Public Sub ACategoryUpdateConflictsOnlyWhenTheRowChangedElsewhere()
         Dim seafood As Category = db.Categories.Single(Function(c) c.CategoryID = 8)
         seafood.Description = "Fish and shellfish"
         db.SubmitChanges()
