@@ -109,10 +109,13 @@ Public Class frmLINQ2SQL
         'because the Orders DataGridView moves the row to the top when the
         'ShippedDate changes in Beta 1 and it's Order_Details aren't populated.
         objOrder = CType(OrdersBindingSource.Current, Order_)
+        ' A customer with no orders has no current order, and so no details. New details take
+        ' this order's ID.
+        intOrderID = If(objOrder Is Nothing, 0, objOrder.OrderID)
 
         Order_DetailsBindingSource.DataMember = ""
         Order_DetailsBindingSource.DataSource = From Dtls In dcNwind.Order_Details _
-                                                                   Where Dtls.OrderID = objOrder.OrderID _
+                                                                   Where Dtls.OrderID = intOrderID _
                                                                    Select Dtls
 
         OrdersBindingSource.ResetBindings(True)
@@ -121,9 +124,9 @@ Public Class frmLINQ2SQL
     End Sub
 
     Private Sub CustomerBindingSource_PositionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CustomerBindingSource.PositionChanged
-        ' Only Queries mode reloads the child grids here. Tables mode relies on the DataMember
-        ' chain.
-        If optLinqQueries.Checked Then
+        ' Queries and SProc modes reload the child grids here. Tables mode relies on the
+        ' DataMember chain.
+        If optLinqQueries.Checked Or optLinqSproc.Checked Then
             LoadOrdersGrid()
             OrdersBindingSource.MoveFirst()
             ' MoveFirst raises no PositionChanged when the position is already 0, so the details
@@ -133,7 +136,7 @@ Public Class frmLINQ2SQL
     End Sub
 
     Private Sub OrdersBindingSource_PositionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OrdersBindingSource.PositionChanged
-        If optLinqQueries.Checked AndAlso OrdersBindingSource.Current IsNot Nothing Then
+        If (optLinqQueries.Checked Or optLinqSproc.Checked) AndAlso OrdersBindingSource.Current IsNot Nothing Then
             LoadOrder_DetailsGrid()
         End If
     End Sub
@@ -199,6 +202,8 @@ Public Class frmLINQ2SQL
             Do Until Not strProductIDs.Contains(.ProductID.ToString)
                 .ProductID = CInt(1 + Rnd() * 76)
             Loop
+            ' The product is kept, so the order's next detail takes another one.
+            strProductIDs &= .ProductID.ToString & " "
 
             ' Quantity ranges from 1 to 51, because 1 + 0.99 * 50 = 50.5 and higher values round
             ' up.
@@ -388,9 +393,9 @@ Public Class frmLINQ2SQL
                     strMessage = dcNwind.ChangeConflicts.Count.ToString & " concurrency conflict(s) have been detected in " & _
                         "Object '" & cc.Object.ToString & "', " & _
                         "Member '" & m.Member.Name & "'" & vbCrLf & _
-                        "Original Value = " & m.OriginalValue.ToString & vbCrLf & _
-                        "Current Value = " & m.CurrentValue.ToString & vbCrLf & _
-                        "Database Value = " & m.DatabaseValue.ToString & vbCrLf & vbCrLf & _
+                        "Original Value = " & Convert.ToString(m.OriginalValue) & vbCrLf & _
+                        "Current Value = " & Convert.ToString(m.CurrentValue) & vbCrLf & _
+                        "Database Value = " & Convert.ToString(m.DatabaseValue) & vbCrLf & vbCrLf & _
                         "Click Yes to force the Refresh method to " & _
                         "keep the Current value that has been changed, but update the other values with " & _
                         "the database values." & vbCrLf & _
@@ -480,6 +485,9 @@ Public Class frmLINQ2SQL
             'submit the changes
             ProcessChanges()
 
+        Else
+            ' No keeps the row in the grid and the order with its customer.
+            e.Cancel = True
         End If
 
     End Sub

@@ -121,12 +121,29 @@ Public Class FormTests
         frm.OrdersBindingSource.Position = 1
         Settle()
         Assert.Equal({16, 19}, frm.Order_DetailsBindingSource.List.Cast(Of Order_Detail)().Select(Function(d) d.ProductID))
+        ' A new detail under an existing order takes the order's ID.
+        ClickNewRow(frm.Order_DetailsDataGridView)
+        Assert.Equal(11066, frm.Order_DetailsBindingSource.List.Cast(Of Order_Detail)().Last().OrderID)
 
+        ' The procedure's customers; the grids follow a move there too.
         frm.optLinqSproc.Checked = True
         frm.btnReload.PerformClick()
         Settle()
         Assert.Contains("-- @Country: [USA]", frm.txtLog.Text)
         Assert.Equal(3, frm.CustomerBindingSource.Count)
+        frm.btnMoveNext.PerformClick()
+        Assert.Equal({11074, 11066}, frm.OrdersBindingSource.List.Cast(Of Order_)().Select(Function(o) o.OrderID))
+        frm.OrdersBindingSource.Position = 1
+        Settle()
+        Assert.Equal({16, 19}, frm.Order_DetailsBindingSource.List.Cast(Of Order_Detail)().Select(Function(d) d.ProductID))
+
+        ' A reload when the first customer has no orders shows no orders and no details.
+        Sql("DELETE FROM `Order Details` WHERE OrderID IN (SELECT OrderID FROM Orders WHERE CustomerID = 'BLUEB')")
+        Sql("DELETE FROM Orders WHERE CustomerID = 'BLUEB'")
+        frm.btnReload.PerformClick()
+        Settle()
+        Assert.Equal(0, frm.OrdersBindingSource.Count)
+        Assert.Equal(0, frm.Order_DetailsBindingSource.Count)
     End Sub
 
     <Fact>
@@ -173,12 +190,17 @@ Public Class FormTests
         Assert.Equal({"Preparing to Delete OrderID 11070"}, answered)
         Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM Orders WHERE OrderID = 11070")))
         Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM `Order Details` WHERE OrderID = 11070")))
-        ' On the customer's last order row; No keeps the order in the database (the form's handler
-        ' lets the grid drop the row).
+        ' No keeps the row and the order.
         answer = "No"
         pressDelete(0)
         Assert.Equal(2, answered.Count)
-        Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM `Order Details` WHERE OrderID = 11069")))
+        Assert.Equal(11069, frm.OrdersBindingSource.List.Cast(Of Order_)().Single().OrderID)
+        frm.btnSubmitChanges.PerformClick()
+        Assert.Equal("BERLI", Sql("SELECT CustomerID FROM Orders WHERE OrderID = 11069"))
+        ' The customer's last order row.
+        answer = "Yes"
+        pressDelete(0)
+        Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM `Order Details` WHERE OrderID = 11069")))
         Assert.Equal(0, frm.OrdersBindingSource.Count)
         Assert.Equal(0, frm.Order_DetailsBindingSource.Count)
         frm.btnMoveNext.PerformClick()
@@ -195,12 +217,13 @@ Public Class FormTests
         frm.btnSubmitChanges.PerformClick()
         Assert.Equal("Jonas Becker", Sql("SELECT ContactName FROM Customers WHERE CustomerID = 'BERLI'"))
 
-        Sql("UPDATE Customers SET ContactName = 'Lena Vogel', City = 'Potsdam' WHERE CustomerID = 'BERLI'")
+        ' Region was empty (null) before.
+        Sql("UPDATE Customers SET ContactName = 'Lena Vogel', City = 'Potsdam', Region = 'BE' WHERE CustomerID = 'BERLI'")
         frm.ContactNameTextBox.Text = "Jonas Weber"
         frm.ContactNameTextBox.DataBindings("Text").WriteValue()
         answer = "Yes"
         frm.btnSubmitChanges.PerformClick()
-        Assert.Equal(2, answered.Count)
+        Assert.Equal(3, answered.Count)
         Assert.Equal("Jonas Weber", Sql("SELECT ContactName FROM Customers WHERE CustomerID = 'BERLI'"))
         Assert.Equal("Potsdam", Sql("SELECT City FROM Customers WHERE CustomerID = 'BERLI'"))
     End Sub
