@@ -329,8 +329,8 @@ Namespace System.Data.Linq
         Private Sub Insert(ByVal meta As MetaTable, ByVal entity As Object)
             SyncForeignKeys(meta, entity)
             If Not Custom("Insert", meta, entity) Then InsertRow(meta, entity)
-            ' A single integer key that the database generates, or that is still 0, was numbered by the database:
-            ' it is read back, also after a submit that was rolled back.
+            ' A single integer key that the database generates, or that is still 0, was numbered by
+            ' the database: it is read back, also after a submit that was rolled back.
             Dim keys As List(Of MetaColumn) = meta.Keys
             If keys.Count = 1 AndAlso {GetType(Integer), GetType(Long), GetType(Short)}.Contains(keys(0).ValueType) AndAlso
                (keys(0).Attr.IsDBGenerated OrElse Convert.ToInt64(If(keys(0).GetValue(entity), 0)) = 0) Then
