@@ -225,7 +225,8 @@ namespace DynCube
                         DataTable dt = ds.Tables[cdef.FactTableName.Replace(".", "_")];
 
                         // seek the dimension's table that has the required key column
-                        ColumnBinding cb = (ColumnBinding)db.Dimensions[cdef.DimensionName].KeyAttribute.KeyColumns[0].Source;
+                        DimensionAttribute ka = db.Dimensions[cdef.DimensionName].KeyAttribute;
+                        ColumnBinding cb = (ColumnBinding)ka.KeyColumns[0].Source;
                         DataColumn dcDimTbl = ds.Tables[cb.TableID].Columns[cb.ColumnID];
 
                         if (!dt.Columns.Contains(cdef.SourceColumn))
@@ -254,7 +255,6 @@ namespace DynCube
                             d = c.MeasureGroups[0].Dimensions.Add(cdef.Name);
 
                         // setup key attribute, bound to the fact table's column
-                        DimensionAttribute ka = db.Dimensions[cdef.DimensionName].KeyAttribute;
                         MeasureGroupAttribute mga = d.Attributes.Add(ka.ID);
                         mga.KeyColumns.Add(new DataItem(dt.TableName, cdef.SourceColumn, ka.KeyColumns[0].DataType));
                         // Granularity is set on the key attribute so the measure group joins the
